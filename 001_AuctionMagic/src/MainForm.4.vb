@@ -1,0 +1,14 @@
+Option Strict Off
+Option Explicit On 
+
+Imports mshtml
+Imports System.Windows.Forms
+
+Partial Public Class MainForm
+    Inherits System.Windows.Forms.Form
+
+#Region " Windows フォーム デザイナで生成されたコード "
+
+#End Region
+
+End Class
