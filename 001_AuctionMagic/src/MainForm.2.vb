@@ -52,11 +52,11 @@ Partial Public Class MainForm
     Private Version As String = "1.80"
     Private RetryCounter As Integer = 0
     Private CurrentFile As String = ""
-    Private EndingConfirm As Boolean = False
+    Friend EndingConfirm As Boolean = False
     ''' <summary>
     ''' Upper bound 9 gives ten slots, indices 0 to 9.
     ''' </summary>
-    Private ShipLink(9) As String '特定地域以外ヤフオクフラグ、入札者制限のため
+    Friend ShipLink(9) As String '特定地域以外ヤフオクフラグ、入札者制限のため
     Private LoginCounter As Integer = 0 'Wend用
     Private DummyChar As Integer = 97
     Private BrowserFlag As String = "" '表示ブラウザの場所

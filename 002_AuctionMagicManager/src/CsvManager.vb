@@ -452,6 +452,13 @@ Public Class BrowserWrapper
         CType(AxWebBrowser.Application, IOleControl).OnAmbientPropertyChange(DISPID_AMBIENT_DLCONTROL)
     End Sub
 End Class
+''' <summary>
+''' How Comparer compares a column's texts: as text, or as numbers, prices, times and dates.
+''' </summary>
+Public Enum ComparisonMode
+    [String]
+    Number
+End Enum
 Public Class Comparer
     Implements System.Collections.IComparer
     Public ComparisonMode As ComparisonMode

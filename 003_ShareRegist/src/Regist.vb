@@ -48,11 +48,11 @@ Public Class Regist
         Try
             Dim str As String = AxWebBrowser1.Document.body.innerTEXT
             If str.IndexOf("ページが見つかりません") <> -1 Or str.IndexOf("サーバーが見つからない") <> -1 Or str.IndexOf("取り消されたアクション") <> -1 Then
-                MessageBox.Show("ウェブページへアクセスできませんでした。" & vbCrLf & "ソフトウェアを強制終了します。", "エラー", vbOKOnly, MessageBoxIcon.Error)
+                MessageBox.Show("ウェブページへアクセスできませんでした。" & vbCrLf & "ソフトウェアを強制終了します。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End
             End If
             If str.IndexOf("エラー") <> -1 Then
-                MessageBox.Show(str.Substring(4), "エラー", vbOKOnly, MessageBoxIcon.Error)
+                MessageBox.Show(str.Substring(4), "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
             End If
             If str.IndexOf("認証成功") <> -1 Then
@@ -84,7 +84,7 @@ Public Class Regist
                 sw.Close()
                 stream.Close()
 
-                MessageBox.Show("ユーザー認証が完了しました。", "", vbOKOnly, MessageBoxIcon.Information)
+                MessageBox.Show("ユーザー認証が完了しました。", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
                 Try
                     System.Diagnostics.Process.Start(Application.StartupPath & "\AuctionMagicManager.exe")
@@ -96,7 +96,7 @@ Public Class Regist
             End If
 
         Catch ex As Exception
-            MessageBox.Show("レジストファイルの作成に失敗しました。" & ex.ToString(), "エラー", vbOKOnly, MessageBoxIcon.Error)
+            MessageBox.Show("レジストファイルの作成に失敗しました。" & ex.ToString(), "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End
         End Try
     End Sub
