@@ -66,7 +66,7 @@ Partial Public Class MainForm
     ''' so the IO type must be written out in full when it is meant. The value is read once, when
     ''' the form is built.
     ''' </summary>
-    Private Directory As String = Application.StartupPath
+    Private Directory As String = Application.StartupPath & System.IO.Path.DirectorySeparatorChar
     Private Edition As Boolean = False
 #End Region
 End Class

@@ -247,11 +247,11 @@ Partial Public Class MainForm
         Dim Str() As String
 
         ' Directory is joined by plain concatenation, so it must end with a path separator for the
-        ' "./data" part to land inside it.
-        Dim fi As New IO.FileInfo(Directory & "./data/category.dat")
+        ' "./Data" part to land inside it.
+        Dim fi As New IO.FileInfo(Directory & "./Data/category.dat")
         ' When the file is missing or empty, the list is left unchanged.
         If fi.Exists = True AndAlso fi.Length > 0 Then
-            Dim sr As New StreamReader(Directory & "./data/category.dat", System.Text.Encoding.GetEncoding("Shift_JIS"))
+            Dim sr As New StreamReader(Directory & "./Data/category.dat", System.Text.Encoding.GetEncoding("Shift_JIS"))
             Try
                 '１行ずつ読み込む
                 While sr.Peek() > -1
@@ -275,7 +275,7 @@ Partial Public Class MainForm
         Dim I As Integer
         ' False overwrites the whole file. The encoding must match the one LoadCategory reads
         ' with.
-        Dim sr As New StreamWriter(Directory & "./data/category.dat", False, System.Text.Encoding.GetEncoding("Shift_JIS"))
+        Dim sr As New StreamWriter(Directory & "./Data/category.dat", False, System.Text.Encoding.GetEncoding("Shift_JIS"))
         Try
             For I = 0 To CategoryList.Items.Count - 1
                 sr.WriteLine(CategoryList.Items(I).Text + "<>" + CategoryList.Items(I).SubItems(1).Text + "<>" + CategoryList.Items(I).Tag)

@@ -219,7 +219,7 @@ Partial Public Class MainForm
             .featuredAmount = ""
             .ReservePrice = ""
         End With
-        SaveSellingData(Directory & "./data/default.xml", DefaultData)
+        SaveSellingData(Directory & "./Data/default.xml", DefaultData)
     End Function
 
 
@@ -522,7 +522,7 @@ Partial Public Class MainForm
                 If System.IO.File.Exists(System.Windows.Forms.Application.StartupPath & "\Regist.exe") Then
                     ' The editor exits after starting the registration program, so it must be
                     ' started again afterwards.
-                    Process.Start(System.Windows.Forms.Application.StartupPath & "\Regist.exe")
+                    Process.Start(System.Windows.Forms.Application.StartupPath & "/Regist.exe")
                     End
                 Else
                     MessageBox.Show("ユーザー認証用のアプリケーションが見つかりません。" & vbCrLf & "ソフトウェアを強制終了します。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -536,7 +536,7 @@ Partial Public Class MainForm
         Dim setting As New AppSetting
         setting.LoadAppSetting(Me)
 
-        LoadSettingXML(Me.Directory & "./data/setting.xml")
+        LoadSettingXML(Me.Directory & "./Data/setting.xml")
 
         Me.AucTerm.SelectedIndex = 3
         ' "HH" is the 24-hour clock, so 14:30 selects index 14. This assumes the list holds hours
@@ -551,11 +551,11 @@ Partial Public Class MainForm
 
         AxWebBrowser1.Navigate("http://www.auction-tools.example/prog/aucm/portal/?version=edit" & Version)
 
-        Dim fi As New FileInfo(Directory & "./data/default.xml")
+        Dim fi As New FileInfo(Directory & "./Data/default.xml")
 
         ' The template is applied only if default.xml exists and is not empty.
         If fi.Exists = True AndAlso fi.Length > 0 Then
-            DefaultData = LoadSellingData(Directory & "./data/default.xml")
+            DefaultData = LoadSellingData(Directory & "./Data/default.xml")
             InputSellingData(DefaultData)
             ReloadShipValue()
         End If
@@ -607,7 +607,7 @@ Partial Public Class MainForm
                 Array.Sort(folders)
                 If folders.Length > 0 Then
                     For i As Integer = 0 To folders.Length - 1
-                        SaveCategory.Items.Add(folders(i).Substring(folders(i).LastIndexOf("\") + 1))
+                        SaveCategory.Items.Add(folders(i).Substring(folders(i).LastIndexOfAny("\/".ToCharArray) + 1))
                     Next
                 Else
                     System.IO.Directory.CreateDirectory(Me.Directory & "\Data\フォルダ1")

@@ -27,7 +27,7 @@ Partial Public Class SettingForm
             ComboboxPos(3) = frm.shiplist10.SelectedIndex
             ' Loading happens after the list positions are captured. A load failure skips setForm,
             ' and the error is shown.
-            sd = LoadXML(Application.StartupPath & "./data/setting.xml")
+            sd = LoadXML(Application.StartupPath & "/Data/setting.xml")
             setForm()
         Catch ex As Exception
             MessageBox.Show(ex.ToString)
@@ -133,7 +133,7 @@ Partial Public Class SettingForm
         Try
             reloadForm()
             getForm()
-            SaveXML(Application.StartupPath & "./data/setting.xml", sd)
+            SaveXML(Application.StartupPath & "/Data/setting.xml", sd)
         Catch ex As Exception
             MessageBox.Show(ex.ToString)
         End Try

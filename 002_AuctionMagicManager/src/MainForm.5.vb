@@ -104,7 +104,7 @@ Partial Public Class MainForm
             Me.Text = Me.Text & " FreeEdition"
         ElseIf File.Exists(Application.StartupPath & "\Regist.exe") Then
             'ユーザー情報登録画面を起動
-            System.Diagnostics.Process.Start(Application.StartupPath & "\Regist.exe")
+            System.Diagnostics.Process.Start(Application.StartupPath & "/Regist.exe")
             End
         Else
             MessageBox.Show("ユーザー認証用のアプリケーションが見つかりません。" & vbCrLf & _
@@ -243,7 +243,7 @@ SkipCheck:
                 ' folder on every reload.
                 Array.Sort(SubDir)
                 For Each s In SubDir
-                    Me.TreeView1.Nodes(0).Nodes.Add(s.Substring(s.LastIndexOf("\") + 1))
+                    Me.TreeView1.Nodes(0).Nodes.Add(s.Substring(s.LastIndexOfAny("\/".ToCharArray) + 1))
                 Next
             Else
                 MessageBox.Show("データディレクトリが見つかりません。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -347,7 +347,7 @@ SkipCheck:
             ' Without setting.xml the editor is started for first-time setup and this program
             ' ends.
             MessageBox.Show("おまかせ君エディターの初期設定を行ってから起動して下さい。", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            System.Diagnostics.Process.Start(Application.StartupPath & "\AuctionMagic.exe")
+            System.Diagnostics.Process.Start(Application.StartupPath & "/AuctionMagic.exe")
             End
         End If
     End Function

@@ -180,7 +180,7 @@ Partial Public Class MainForm
     ''' current working directory. Inside this class the name Directory means this string field, so
     ''' the System.IO type has to be written with its namespace.
     ''' </summary>
-    Friend Directory As String = System.Windows.Forms.Application.StartupPath
+    Friend Directory As String = System.Windows.Forms.Application.StartupPath & System.IO.Path.DirectorySeparatorChar
 
     'BMA情報（セッティング）
     Friend SettingData As SettingData

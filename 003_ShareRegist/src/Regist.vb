@@ -87,7 +87,7 @@ Public Class Regist
                 MessageBox.Show("ユーザー認証が完了しました。", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
                 Try
-                    System.Diagnostics.Process.Start(Application.StartupPath & "\AuctionMagicManager.exe")
+                    System.Diagnostics.Process.Start(Application.StartupPath & "/AuctionMagicManager.exe")
                 Catch
 
                 End Try
