@@ -4,7 +4,7 @@
 set -euo pipefail
 cd "$(dirname "$0")"
 
-packages=(mono-devel libmono-system-windows-forms4.0-cil libmono-system-web4.0-cil xvfb xauth fonts-ipafont-gothic)
+packages=(mono-devel libmono-system-windows-forms4.0-cil libmono-system-web4.0-cil xvfb xauth xdotool fonts-ipafont-gothic)
 missing=()
 for p in "${packages[@]}"; do
   dpkg -s "$p" >/dev/null 2>&1 || missing+=("$p")

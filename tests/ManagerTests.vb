@@ -1,0 +1,253 @@
+' The manager's jobs that need no site: the start, the folder tree and listing list, preview and
+' delete, keyword selection, the tools and the layouts it keeps; then the rules they rest on.
+Imports System.Drawing
+Imports AuctionMagicManager
+
+Public Class ManagerTests
+    Public Sub New()
+        Ui.Reset()
+        Ui.FreshData()
+        Fixtures.WriteSetting("seller", "secret")
+    End Sub
+
+    Private Shared ReadOnly Data As String = Path.Combine(Ui.Install, "Data")
+
+    ' Writes Data\folder\title.amx as the editor saves a listing.
+    Private Shared Sub WriteListing(ByVal folder As String, ByVal title As String, ByVal price As Integer)
+        Directory.CreateDirectory(Path.Combine(Data, folder))
+        Dim sd As New SellingData With {.Title = title, .StartPrice = price, .Quantity = 1, .Duration = 3, .isNewDuration = True,
+            .ClosingTime = 22, .CategoryCode = "2084005", .AutoBr = True, .Description = title & "の説明<br>二行目"}
+        Using fs As New FileStream(Path.Combine(Data, folder, title & ".amx"), FileMode.Create)
+            Call New Xml.Serialization.XmlSerializer(GetType(SellingData)).Serialize(fs, sd)
+        End Using
+    End Sub
+
+    Private Shared Function Texts(ByVal lv As ListView, ByVal column As Integer) As String()
+        Return lv.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(column).Text).OrderBy(Function(s) s).ToArray()
+    End Function
+
+    Private Shared Function Node(ByVal form As MainForm, ByVal text As String) As TreeNode
+        Dim tree As TreeView = CType(Ui.Get(form, "TreeView1"), TreeView)
+        Return tree.Nodes(0).Nodes.Cast(Of TreeNode).FirstOrDefault(Function(n) n.Text = text)
+    End Function
+
+    Private Shared Sub Show(ByVal form As MainForm, ByVal text As String)
+        CType(Ui.Get(form, "TreeView1"), TreeView).SelectedNode = Node(form, text)
+    End Sub
+
+    ' Ends the programs started from the install folder with the given executable; True once one was seen.
+    Private Shared Function EndStarted(ByVal exe As String) As Boolean
+        Dim seen As Boolean = False
+        Dim limit As DateTime = DateTime.Now.AddSeconds(30)
+        Do Until seen OrElse DateTime.Now > limit
+            For Each dir As String In Directory.GetDirectories("/proc")
+                Dim cmd As String = ""
+                Try
+                    cmd = File.ReadAllText(Path.Combine(dir, "cmdline"))
+                Catch
+                End Try
+                If cmd.Contains(Ui.Install) AndAlso (cmd.Contains("/" & exe) OrElse cmd.Contains("\" & exe)) Then
+                    Process.GetProcessById(CInt(Path.GetFileName(dir))).Kill()
+                    seen = True
+                End If
+            Next
+            Threading.Thread.Sleep(200)
+        Loop
+        Return seen
+    End Function
+
+    ' Clicks the OK button of a message box that another program shows on this display.
+    Private Shared Function ClickOk() As Boolean
+        For i As Integer = 1 To 150
+            Dim find As Process = Process.Start(New ProcessStartInfo("xdotool", "search --onlyvisible --name ^OK$") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Dim id As String = find.StandardOutput.ReadToEnd().Split(ChrW(10))(0).Trim()
+            find.WaitForExit()
+            If id <> "" Then
+                Process.Start("xdotool", "mousemove --window " & id & " 5 5 click 1").WaitForExit()
+                Return True
+            End If
+            Threading.Thread.Sleep(200)
+        Next
+        Return False
+    End Function
+
+    <Fact>
+    Public Sub WithoutSettingsItSaysSoStartsTheEditorAndEnds()
+        Ui.Run(Sub() Fixtures.OpenManager().Close())
+        File.Delete(Path.Combine(Data, "setting.xml"))
+        Dim manager As Process = Process.Start(New ProcessStartInfo("mono", "AuctionMagicManager.exe") With {.WorkingDirectory = Ui.Install, .UseShellExecute = False})
+        Try
+            Assert.True(ClickOk())
+            Assert.True(manager.WaitForExit(30000))
+            Assert.True(EndStarted("AuctionMagic.exe"))
+        Finally
+            If Not manager.HasExited Then manager.Kill()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub WindowAndDialogLayoutsAreKeptOnExitAndResetOnRequest()
+        WriteListing("本", "辞書", 500)
+        Dim width As Integer
+        Ui.Run(Sub()
+                   Dim form As MainForm = Fixtures.OpenManager()
+                   form.Size = New Size(900, 650)
+                   form.Location = New Point(30, 40)
+                   CType(Ui.Get(form, "ListView1"), ListView).Columns(0).Width = 300
+                   Show(form, "本")
+                   CType(Ui.Get(form, "ListView1"), ListView).Items(0).Checked = True
+                   Ui.OnShown(Of SubmitAuction)(Sub(d)
+                                                    d.Size = New Size(800, 500)
+                                                    CType(Ui.Get(d, "ListView"), ListView).Columns(0).Width = 250
+                                                    d.Close()
+                                                End Sub)
+                   Ui.Click(form, "MenuItem15")
+                   form.Close()
+                   Assert.Equal(New Size(800, 500), Kept().SubmitSize)
+
+                   form = Fixtures.OpenManager()
+                   Assert.Equal(New Size(900, 650), form.Size)
+                   Assert.Equal(New Point(30, 40), form.Location)
+                   Assert.Equal(300, CType(Ui.Get(form, "ListView1"), ListView).Columns(0).Width)
+                   Show(form, "本")
+                   CType(Ui.Get(form, "ListView1"), ListView).Items(0).Checked = True
+                   Ui.OnShown(Of SubmitAuction)(Sub(d)
+                                                    width = CType(Ui.Get(d, "ListView"), ListView).Columns(0).Width
+                                                    d.Close()
+                                                End Sub)
+                   Ui.Click(form, "MenuItem15")
+                   Assert.Equal(250, width)
+
+                   Ui.Answers.Enqueue(DialogResult.Yes)
+                   Ui.Click(form, "MenuItem49")
+                   Assert.False(File.Exists(Path.Combine(Data, "FormsSetting.xml")))
+                   form.Close()
+               End Sub)
+        Assert.Equal(New Size(900, 650), Kept().MainSize)
+        Assert.Equal(Size.Empty, Kept().SubmitSize)
+        Assert.Empty(Ui.Errors)
+    End Sub
+
+    Private Shared Function Kept() As FormsInfo
+        Using fs As New FileStream(Path.Combine(Data, "FormsSetting.xml"), FileMode.Open)
+            Return CType(New Xml.Serialization.XmlSerializer(GetType(FormsInfo)).Deserialize(fs), FormsInfo)
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub FolderTreeListsChecksAndCountsRefreshesAndDeletesAFolder()
+        WriteListing("本", "辞書", 500)
+        WriteListing("本", "写真集", 1200)
+        WriteListing("衣類", "セーター", 800)
+        Ui.Run(Sub()
+                   Dim form As MainForm = Fixtures.OpenManager()
+                   Dim lv As ListView = CType(Ui.Get(form, "ListView1"), ListView)
+                   Dim count As StatusBarPanel = CType(Ui.Get(form, "StatusBarPanel1"), StatusBarPanel)
+                   Show(form, "全てのオークション")
+                   Assert.Equal(New String() {"セーター", "写真集", "辞書"}, Texts(lv, 0))
+                   Ui.Click(form, "MenuItem33")
+                   Assert.Equal(3, lv.CheckedItems.Count)
+                   Assert.Equal("選択しているオークション：3/3個", count.Text)
+                   Ui.Click(form, "MenuItem34")
+                   Assert.Equal(0, lv.CheckedItems.Count)
+                   lv.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "辞書").Checked = True
+                   Assert.Equal("選択しているオークション：1/3個", count.Text)
+
+                   Show(form, "本")
+                   Assert.Equal(New String() {"写真集", "辞書"}, Texts(lv, 0))
+                   Assert.Equal("辞書", lv.CheckedItems(0).Text)
+
+                   Directory.CreateDirectory(Path.Combine(Data, "処分"))
+                   Ui.Click(form, "MenuItem2")
+                   Show(form, "処分")
+                   Ui.Answers.Enqueue(DialogResult.Yes)
+                   Ui.Click(form, "MenuItem46")
+                   Assert.False(Directory.Exists(Path.Combine(Data, "処分")))
+                   Assert.Null(Node(form, "処分"))
+                   form.Close()
+               End Sub)
+        Assert.Empty(Ui.Errors)
+    End Sub
+
+    <Fact>
+    Public Sub PreviewWritesTheListingPageAndDeleteRemovesTheFile()
+        WriteListing("本", "辞書", 500)
+        WriteListing("本", "写真集", 1200)
+        Ui.Run(Sub()
+                   Dim form As MainForm = Fixtures.OpenManager()
+                   Dim lv As ListView = CType(Ui.Get(form, "ListView1"), ListView)
+                   Show(form, "本")
+                   lv.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "辞書").Selected = True
+                   Ui.Click(form, "MenuItem39")
+                   Dim html As String = File.ReadAllText(Path.Combine(Data, "Buffer.html"), System.Text.Encoding.GetEncoding("Shift_JIS"))
+                   Assert.Contains("<td class=""val"">辞書</td>", html)
+                   Assert.Contains("<td class=""val"">500円</td>", html)
+                   Assert.Contains("約4日間 22時台に終了 0回転", html)
+                   Assert.Contains("辞書の説明<br>二行目", html)
+
+                   Ui.Answers.Enqueue(DialogResult.Yes)
+                   Ui.Click(form, "MenuItem3")
+                   Assert.Equal("1件の商品を本当に削除しますか？", Ui.Messages.Last())
+                   Assert.False(File.Exists(Path.Combine(Data, "本", "辞書.amx")))
+                   Assert.Equal(New String() {"写真集"}, Texts(lv, 0))
+                   form.Close()
+               End Sub)
+        Assert.Empty(Ui.Errors)
+    End Sub
+
+    <Fact>
+    Public Sub KeywordSelectionChecksTitlesHoldingEveryWordAndAsksForOne()
+        Ui.Run(Sub()
+                   Dim form As MainForm = Fixtures.OpenManager()
+                   Dim lv As ListView = CType(Ui.Get(form, "ListView4"), ListView)
+                   For Each title As String In {"青いシャツ M", "赤いシャツ", "青い帽子"}
+                       lv.Items.Add(New ListViewItem(New String() {"x1", title, "100 円", "-", "-", "1 日", "1", "-", "0"}))
+                   Next
+                   lv.Items(1).Checked = True
+                   Ui.OnShown(Of SearchForm)(Sub(f)
+                                                 Ui.Click(f, "SearchButton")
+                                                 CType(Ui.Get(f, "SearchKeyword"), TextBox).Text = "シャツ　青い"
+                                                 Ui.Click(f, "SearchButton")
+                                             End Sub)
+                   Ui.Click(form, "MenuItem50")
+                   Assert.Equal("検索するキーワードを入力してください。", Ui.Messages.Last())
+                   Assert.Equal(New Boolean() {True, False, False}, lv.Items.Cast(Of ListViewItem).Select(Function(i) i.Checked).ToArray())
+                   form.Close()
+               End Sub)
+        Assert.Empty(Ui.Errors)
+    End Sub
+
+    <Fact>
+    Public Sub ToolsStartTheEditorAndRegistrationToolAndCsvImportReloadsTheFolders()
+        Try
+            Ui.Run(Sub()
+                       Dim form As MainForm = Fixtures.OpenManager()
+                       Ui.Click(form, "MenuItem47")
+                       Ui.Click(form, "MenuItem45")
+                       Directory.CreateDirectory(Path.Combine(Data, "取込"))
+                       Ui.Click(form, "MenuItem7")
+                       Assert.True(Ui.WaitFor(Function() Node(form, "取込") IsNot Nothing))
+                       form.Close()
+                   End Sub)
+        Finally
+            Assert.True(EndStarted("AuctionMagic.exe"))
+            Assert.True(EndStarted("Regist.exe"))
+        End Try
+        Assert.Empty(Ui.Errors)
+    End Sub
+
+    <Fact>
+    Public Sub StringControlReadsBetweenMarkersAndMovesOnlyPastWhatItRead()
+        Dim src As String = "<TD>a</TD><TD></TD><TD>c</TD>"
+        Assert.Equal("a", StringControl.GetBetween(src, "<TD>", "</TD>"))
+        Assert.Equal("", StringControl.GetBetween(src, "<TH>", "</TD>"))
+        Assert.Equal("a", StringControl.GetBetween2(src, "<TD>", "</TD>"))
+        Assert.Equal("</TD><TD></TD><TD>c</TD>", src)
+        ' An empty cell reads as "" and leaves the text where it was, so the next read meets it again.
+        Assert.Equal("", StringControl.GetBetween2(src, "<TD>", "</TD>"))
+        Assert.Equal("</TD><TD></TD><TD>c</TD>", src)
+        StringControl.DeleteHead2(src, "<TD>")
+        Assert.Equal("TD></TD><TD>c</TD>", src)
+        Assert.Equal("c", StringControl.GetBetween2(src, "<TD>", "</TD>"))
+    End Sub
+End Class
