@@ -166,8 +166,11 @@ Namespace AxSHDocVw
             _view.MaximumSize = New Drawing.Size(Math.Max(_page.ClientSize.Width - 24, 100), 0)
             _view.Text = text.Text.ToString()
             _view.Links.Clear()
+            Dim shown As Integer = 0
             For Each link As Tuple(Of Integer, Integer, Element) In text.Links
-                If link.Item1 + link.Item2 <= _view.Text.Length Then _view.Links.Add(link.Item1, link.Item2, link.Item3)
+                If link.Item1 < shown OrElse link.Item1 + link.Item2 > _view.Text.Length Then Continue For
+                _view.Links.Add(link.Item1, link.Item2, link.Item3)
+                shown = link.Item1 + link.Item2
             Next
         End Sub
 
