@@ -216,3 +216,33 @@ Public Module Fixtures
         Return form
     End Function
 End Module
+
+''' <summary>
+''' The stand-in site for one test (Using New Site(data)): started from the install folder on a free port
+''' with the account seller / secret (as Fixtures.WriteSetting writes by default) and the given data file
+''' lines (README), the stand-in browser pointed at it; stopped at the end.
+''' </summary>
+Public NotInheritable Class Site
+    Implements IDisposable
+    Private ReadOnly Server As Process
+    Public ReadOnly Url As String
+
+    Public Sub New(Optional ByVal data As String = "", Optional ByVal user As String = "seller", Optional ByVal password As String = "secret")
+        Dim file As String = Path.GetTempFileName()
+        IO.File.WriteAllText(file, data)
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        Dim port As Integer = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
+        probe.Stop()
+        Dim start As New ProcessStartInfo("mono", String.Format("""{0}"" --port {1} --user {2} --password {3} --data ""{4}""", Path.Combine(Ui.Install, "AuctionSite.exe"), port, user, password, file)) With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        Server = Process.Start(start)
+        Server.StandardOutput.ReadLine()
+        Url = "http://127.0.0.1:" & port & "/"
+        Environment.SetEnvironmentVariable("AUCTION_SITE", Url)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Server.Kill()
+        Server.WaitForExit()
+    End Sub
+End Class
