@@ -236,7 +236,7 @@ Public NotInheritable Class Site
         probe.Stop()
         Dim start As New ProcessStartInfo("mono", String.Format("""{0}"" --port {1} --user {2} --password {3} --data ""{4}""", Path.Combine(Ui.Install, "AuctionSite.exe"), port, user, password, file)) With {.UseShellExecute = False, .RedirectStandardOutput = True}
         Server = Process.Start(start)
-        Server.StandardOutput.ReadLine()
+        If Server.StandardOutput.ReadLine() Is Nothing Then Throw New InvalidOperationException("the stand-in site did not start")
         Url = "http://127.0.0.1:" & port & "/"
         Environment.SetEnvironmentVariable("AUCTION_SITE", Url)
     End Sub

@@ -1,0 +1,78 @@
+' The registration tool: it opens on the licence server's version page, checks what the user typed, and
+' shows the licence server's refusal without writing a licence file.
+Public Class RegistTests
+    Public Sub New()
+        Ui.Reset()
+        Ui.FreshData()
+    End Sub
+
+    ' Opens the tool and waits until its browser has loaded the given number of pages.
+    Private Shared Function Open(ByRef pages As List(Of String)) As ShareRegist.Regist
+        Dim form As New ShareRegist.Regist()
+        Dim loaded As New List(Of String)
+        AddHandler CType(Ui.Get(form, "AxWebBrowser1"), AxSHDocVw.AxWebBrowser).DocumentComplete, Sub(s, e) loaded.Add(CStr(e.uRL))
+        pages = loaded
+        form.Show()
+        Assert.True(Ui.WaitFor(Function() loaded.Count = 1))
+        Ui.Pump()
+        Return form
+    End Function
+
+    Private Shared Sub Enter(ByVal form As Form, ByVal user As String, ByVal key As String)
+        CType(Ui.Get(form, "TextBox1"), TextBox).Text = user
+        CType(Ui.Get(form, "TextBox2"), TextBox).Text = key
+        Ui.Click(form, "Button1")
+    End Sub
+
+    <Fact>
+    Public Sub OpensOnTheVersionPageWithoutAMessage()
+        Using New Site()
+            Ui.Run(Sub()
+                       Dim pages As List(Of String) = Nothing
+                       Dim form As ShareRegist.Regist = Open(pages)
+                       Assert.Equal("http://www.shareware-vendor.example/prog/aucm/version.html", pages(0))
+                       Assert.Empty(Ui.Messages)
+                       form.Close()
+                   End Sub)
+        End Using
+        Assert.Empty(Ui.Errors)
+    End Sub
+
+    <Fact>
+    Public Sub InputChecksStopBeforeTheServerIsAsked()
+        Using New Site()
+            Ui.Run(Sub()
+                       Dim pages As List(Of String) = Nothing
+                       Dim form As ShareRegist.Regist = Open(pages)
+                       Enter(form, "", "abcdefgh")
+                       Enter(form, "user@example.jp", "")
+                       Enter(form, "user.example.jp", "abcdefgh")
+                       Enter(form, "user@example", "abcdefgh")
+                       Enter(form, "user@example.jp", "abcdefg")
+                       Ui.Pump()
+                       Assert.Equal(New String() {"ユーザーIDが入力されていません。", "認証キーが入力されていません。", "ユーザーIDが正しくありません。", "ユーザーIDが正しくありません。", "認証キーが正しくありません。"}, Ui.Messages.ToArray())
+                       Assert.Equal(1, pages.Count)
+                       form.Close()
+                   End Sub)
+        End Using
+        Assert.Empty(Ui.Errors)
+    End Sub
+
+    <Fact>
+    Public Sub TheServersRefusalIsShownAndNoLicenceIsWritten()
+        Using New Site()
+            Ui.Run(Sub()
+                       Dim pages As List(Of String) = Nothing
+                       Dim form As ShareRegist.Regist = Open(pages)
+                       Enter(form, "user@example.jp", "abcdefgh")
+                       Assert.True(Ui.WaitFor(Function() Ui.Messages.Count = 1))
+                       Assert.Equal("http://www.shareware-vendor.example/prog/aucm/regist_get.php?pass=YOUR_PASS&mail=user@example.jp&key=abcdefgh", pages(1))
+                       Assert.Equal("ユーザーIDまたは認証キーが正しくありません。", Ui.Messages(0))
+                       Assert.True(form.Visible)
+                       Assert.False(File.Exists(Path.Combine(Ui.Install, "Regist.dat")))
+                       form.Close()
+                   End Sub)
+        End Using
+        Assert.Empty(Ui.Errors)
+    End Sub
+End Class
