@@ -13,10 +13,10 @@ Public Class ManagerTests
     Private Shared ReadOnly Data As String = Path.Combine(Ui.Install, "Data")
 
     ' Writes Data\folder\title.amx as the editor saves a listing.
-    Private Shared Sub WriteListing(ByVal folder As String, ByVal title As String, ByVal price As Integer)
+    Private Shared Sub WriteListing(ByVal folder As String, ByVal title As String, ByVal price As Integer, Optional ByVal picture As String = "")
         Directory.CreateDirectory(Path.Combine(Data, folder))
         Dim sd As New SellingData With {.Title = title, .StartPrice = price, .Quantity = 1, .Duration = 3, .isNewDuration = True,
-            .ClosingTime = 22, .CategoryCode = "2084005", .AutoBr = True, .Description = title & "の説明<br>二行目"}
+            .ClosingTime = 22, .CategoryCode = "2084005", .AutoBr = True, .Description = title & "の説明<br>二行目", .PicturePath = {picture, "", ""}}
         Using fs As New FileStream(Path.Combine(Data, folder, title & ".amx"), FileMode.Create)
             Call New Xml.Serialization.XmlSerializer(GetType(SellingData)).Serialize(fs, sd)
         End Using
@@ -70,6 +70,75 @@ Public Class ManagerTests
         Next
         Return False
     End Function
+
+    ' Signs in as the user does from the portal page the manager opens: through its ログイン link, which
+    ' the manager's own page handler fills in from setting.xml.
+    Private Shared Sub SignIn(ByVal form As MainForm)
+        Dim pane As Object = Ui.Get(form, "AxWebBrowser1")
+        Assert.True(Ui.WaitFor(Function() CStr(pane.LocationURL).Contains("portal") AndAlso pane.Document IsNot Nothing))
+        pane.Document.getElementsByTagName("A")(2).click()
+        Assert.True(Ui.WaitFor(Function() CStr(pane.LocationURL) = "http://auctions.yahoo.co.jp/jp/"))
+    End Sub
+
+    ' The auction's page as the site serves it.
+    Private Shared Function AuctionPage(ByVal site As Site, ByVal id As String) As String
+        Using web As New Net.WebClient With {.Proxy = New Net.WebProxy(site.Url)}
+            Return System.Text.Encoding.GetEncoding("euc-jp").GetString(web.DownloadData("http://page.auctions.yahoo.co.jp/jp/auction/" & id))
+        End Using
+    End Function
+
+    Private Shared Function Statuses(ByVal d As Form, ByVal column As Integer) As String()
+        Return CType(Ui.Get(d, "ListView"), ListView).Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(column).Text).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub BulkListingListsTheCheckedListingsWithAndWithoutAPictureAndStopsOnRequest()
+        Dim picture As String = Path.Combine(Data, "pic.jpg")
+        Using b As New Bitmap(8, 8)
+            b.Save(picture, Imaging.ImageFormat.Jpeg)
+        End Using
+        WriteListing("本", "辞書", 500)
+        WriteListing("本", "写真集", 1200, picture)
+        Using site As New Site()
+            Ui.Run(Sub()
+                       Dim form As MainForm = Fixtures.OpenManager()
+                       SignIn(form)
+                       Show(form, "本")
+                       Ui.Click(form, "MenuItem33")
+                       Dim done As String() = Nothing
+                       Ui.OnShown(Of SubmitAuction)(Sub(d)
+                                                        ' The reserved start belongs to the licensed edition.
+                                                        Assert.False(CType(Ui.Get(d, "GroupBox2"), Control).Enabled)
+                                                        Ui.Click(d, "Start")
+                                                        Ui.WaitFor(Function() Ui.Messages.Contains("一括出品処理が完了しました。"), 60000)
+                                                        done = Statuses(d, 7)
+                                                        d.Close()
+                                                    End Sub)
+                       Ui.Click(form, "MenuItem15")
+                       Assert.Equal(New String() {"成功", "成功"}, done)
+
+                       ' With the final check the run waits on each preview until it is told to go on.
+                       Ui.OnShown(Of SubmitAuction)(Sub(d)
+                                                        CType(Ui.Get(d, "FinalCheck"), CheckBox).Checked = True
+                                                        Ui.Click(d, "Start")
+                                                        Ui.WaitFor(Function() CStr(Ui.Get(d, "BrowserFlag")) = "", 60000)
+                                                        Ui.Click(d, "goNextSubmit")
+                                                        Ui.WaitFor(Function() CStr(Ui.Get(d, "BrowserFlag")) = "", 60000)
+                                                        Ui.Click(d, "Cancel")
+                                                        done = Statuses(d, 7)
+                                                        d.Close()
+                                                    End Sub)
+                       Ui.Click(form, "MenuItem15")
+                       Assert.Equal(New String() {"成功", "強制ストップ"}, done)
+                       form.Close()
+                   End Sub)
+            Dim pages As String() = {AuctionPage(site, "x100000001"), AuctionPage(site, "x100000002")}
+            Assert.Contains(pages, Function(p) p.Contains("<TITLE>辞書") AndAlso Not p.Contains("<IMG"))
+            Assert.Contains(pages, Function(p) p.Contains("<TITLE>写真集") AndAlso p.Contains("<IMG"))
+            Assert.DoesNotContain("写真集", AuctionPage(site, "x100000003"))
+        End Using
+        Assert.Empty(Ui.Errors)
+    End Sub
 
     <Fact>
     Public Sub WithoutSettingsItSaysSoStartsTheEditorAndEnds()
