@@ -56,17 +56,14 @@ Public Class ManagerTests
         Return seen
     End Function
 
-    ' Clicks the OK button of a message box that another program shows on this display.
-    Private Shared Function ClickOk() As Boolean
+    ' Clicks the OK button of the message box that another program shows on this display until it ends.
+    Private Shared Function ClickOkUntilEnded(ByVal program As Process) As Boolean
         For i As Integer = 1 To 150
             Dim find As Process = Process.Start(New ProcessStartInfo("xdotool", "search --onlyvisible --name ^OK$") With {.UseShellExecute = False, .RedirectStandardOutput = True})
             Dim id As String = find.StandardOutput.ReadToEnd().Split(ChrW(10))(0).Trim()
             find.WaitForExit()
-            If id <> "" Then
-                Process.Start("xdotool", "mousemove --window " & id & " 5 5 click 1").WaitForExit()
-                Return True
-            End If
-            Threading.Thread.Sleep(200)
+            If id <> "" Then Process.Start("xdotool", "mousemove --window " & id & " 5 5 click 1").WaitForExit()
+            If program.WaitForExit(200) Then Return True
         Next
         Return False
     End Function
@@ -146,8 +143,7 @@ Public Class ManagerTests
         File.Delete(Path.Combine(Data, "setting.xml"))
         Dim manager As Process = Process.Start(New ProcessStartInfo("mono", "AuctionMagicManager.exe") With {.WorkingDirectory = Ui.Install, .UseShellExecute = False})
         Try
-            Assert.True(ClickOk())
-            Assert.True(manager.WaitForExit(30000))
+            Assert.True(ClickOkUntilEnded(manager))
             Assert.True(EndStarted("AuctionMagic.exe"))
         Finally
             If Not manager.HasExited Then manager.Kill()
@@ -302,6 +298,141 @@ Public Class ManagerTests
             Assert.True(EndStarted("AuctionMagic.exe"))
             Assert.True(EndStarted("Regist.exe"))
         End Try
+        Assert.Empty(Ui.Errors)
+    End Sub
+
+    ' Adds checked rows to the selling list as its fetch fills them: ID, title, price, bids, top bidder,
+    ' time left, server, access, watch.
+    Private Shared Function Selling(ByVal form As MainForm, ByVal ParamArray bids As String()) As ListView
+        Dim lv As ListView = CType(Ui.Get(form, "ListView4"), ListView)
+        For i As Integer = 1 To bids.Length
+            lv.Items.Add(New ListViewItem(New String() {"x1" & i.ToString("D8"), "品" & i, "1,000 円", bids(i - 1), "-", "2 日", "3", "-", "0"})).Checked = True
+        Next
+        CType(Ui.Get(form, "TreeView1"), TreeView).SelectedNode = CType(Ui.Get(form, "TreeView1"), TreeView).Nodes(3)
+        Return lv
+    End Function
+
+    Private Shared Function SiteData(ByVal count As Integer) As String
+        Return String.Concat(Enumerable.Range(1, count).Select(Function(i) String.Format("auction{1}id=x1{0:D8}{1}seller=seller{1}title=品{0}{1}start=1000{1}access=5{1}watch=2" & vbLf, i, vbTab)))
+    End Function
+
+    <Fact>
+    Public Sub OpenShowsTheAuctionPageInThePane()
+        Using New Site(SiteData(2))
+            Ui.Run(Sub()
+                       Dim form As MainForm = Fixtures.OpenManager()
+                       Selling(form, "-", "-").Items(1).Selected = True
+                       Ui.Click(form, "MenuItem27")
+                       Dim pane As Object = Ui.Get(form, "AxWebBrowser1")
+                       Assert.True(Ui.WaitFor(Function() CStr(pane.LocationURL).EndsWith("/x100000002") AndAlso CStr(pane.Document.body.innerText).Contains("品2")))
+                       form.Close()
+                   End Sub)
+        End Using
+        Assert.Empty(Ui.Errors)
+    End Sub
+
+    <Fact>
+    Public Sub FreeEditionFetchesTheCountsOfTenAuctionsAndSaysSo()
+        Using New Site(SiteData(12))
+            Ui.Run(Sub()
+                       Dim form As MainForm = Fixtures.OpenManager()
+                       Dim lv As ListView = Selling(form, Enumerable.Repeat("-", 12).ToArray())
+                       Ui.Click(form, "MenuItem5")
+                       Assert.True(Ui.WaitFor(Function() CStr(Ui.Get(form, "BrowserFlag")) = "", 60000))
+                       Assert.Equal("無料版では出品中オークションのアクセス数の取得が10件に制限されます。", Ui.Messages.Last())
+                       Assert.Equal(Enumerable.Repeat("6", 10).Concat({"-", "-"}), lv.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(7).Text))
+                       form.Close()
+                   End Sub)
+        End Using
+        Assert.Empty(Ui.Errors)
+    End Sub
+
+    <Fact>
+    Public Sub SellingDialogsCheckTheirInputsBeforeAnythingStarts()
+        Dim amounts As String() = Nothing
+        Ui.Run(Sub()
+                   Dim form As MainForm = Fixtures.OpenManager()
+                   Selling(form, "-", "2")
+                   Ui.OnShown(Of FeatureAuction)(Sub(d)
+                                                     Dim price As TextBox = CType(Ui.Get(d, "Price"), TextBox)
+                                                     Ui.Click(d, "Button1")
+                                                     Assert.Equal("注目させるオークションを選択して下さい。", Ui.Messages.Last())
+                                                     CType(Ui.Get(d, "ListView"), ListView).Items(0).Selected = True
+                                                     price.Text = "15"
+                                                     Ui.Click(d, "Button1")
+                                                     Ui.Click(d, "Start")
+                                                     Assert.Equal("金額が設定されているオークションがありません。", Ui.Messages.Last())
+                                                     price.Text = "1500"
+                                                     Ui.Click(d, "Button1")
+                                                     amounts = Statuses(d, 9)
+                                                     d.Close()
+                                                 End Sub)
+                   Ui.Click(form, "MenuItem13")
+                   Assert.Equal(New String() {"1,500 円", ""}, amounts)
+
+                   ' An edit needs a text or a paid option, and a paid option is confirmed first.
+                   Ui.OnShown(Of UpdateAuction)(Sub(d)
+                                                    Ui.Click(d, "Start")
+                                                    Assert.Equal("オークションの編集が行われていません。", Ui.Messages.Last())
+                                                    CType(Ui.Get(d, "CheckBox1"), CheckBox).Checked = True
+                                                    Ui.Answers.Enqueue(DialogResult.No)
+                                                    Ui.Click(d, "Start")
+                                                    Assert.StartsWith("有料オプションが選択されています。", Ui.Messages.Last())
+                                                    Assert.True(CType(Ui.Get(d, "Start"), Button).Enabled)
+                                                    d.Close()
+                                                End Sub)
+                   Ui.Click(form, "MenuItem12")
+
+                   ' Cancelling an auction with bids is confirmed first.
+                   Ui.OnShown(Of CancelAuction)(Sub(d)
+                                                    Ui.Answers.Enqueue(DialogResult.No)
+                                                    Ui.Click(d, "Start")
+                                                    Assert.StartsWith("入札があるオークションを取り消すとキャンセル料が発生します。", Ui.Messages.Last())
+                                                    amounts = Statuses(d, 9)
+                                                    d.Close()
+                                                End Sub)
+                   Ui.Click(form, "MenuItem11")
+                   Assert.Equal(New String() {"", ""}, amounts)
+                   form.Close()
+               End Sub)
+        Assert.Empty(Ui.Errors)
+    End Sub
+
+    <Fact>
+    Public Sub ReListingOverridesPricesAndQuantityOfTheSelectedRows()
+        Dim cells As String()() = Nothing
+        Ui.Run(Sub()
+                   Dim form As MainForm = Fixtures.OpenManager()
+                   Dim lv As ListView = CType(Ui.Get(form, "ListView2"), ListView)
+                   For Each id As String In {"x1", "x2"}
+                       lv.Items.Add(New ListViewItem(New String() {id, "品", "1,000 円", "1月 5日 22時 0分", "b1", "http://edit.auctions.yahoo.co.jp/jp/show/resubmit?aID=" & id, "-", "-"})).Checked = True
+                   Next
+                   CType(Ui.Get(form, "TreeView1"), TreeView).SelectedNode = CType(Ui.Get(form, "TreeView1"), TreeView).Nodes(1)
+                   Ui.OnShown(Of ReSubmitAuction)(Sub(d)
+                                                      ' The reserved start belongs to the licensed edition.
+                                                      Assert.False(CType(Ui.Get(d, "GroupBox4"), Control).Enabled)
+                                                      Dim rows As ListView = CType(Ui.Get(d, "ListView"), ListView)
+                                                      rows.Items(0).Selected = True
+                                                      CType(Ui.Get(d, "textboxStartPrice"), TextBox).Text = "+200"
+                                                      CType(Ui.Get(d, "textboxHopePrice"), TextBox).Text = "0"
+                                                      CType(Ui.Get(d, "textboxQuantity"), TextBox).Text = "3"
+                                                      For Each b As String In {"Button1", "Button3", "Button2"}
+                                                          Ui.Click(d, b)
+                                                      Next
+                                                      rows.Items(0).Selected = False
+                                                      rows.Items(1).Selected = True
+                                                      CType(Ui.Get(d, "textboxStartPrice"), TextBox).Text = "1500"
+                                                      CType(Ui.Get(d, "textboxQuantity"), TextBox).Text = "12"
+                                                      Ui.Click(d, "Button1")
+                                                      Ui.Click(d, "Button2")
+                                                      cells = rows.Items.Cast(Of ListViewItem).Select(Function(i) New String() {i.SubItems(8).Text, i.SubItems(9).Text, i.SubItems(11).Text}).ToArray()
+                                                      d.Close()
+                                                  End Sub)
+                   Ui.Click(form, "MenuItem16")
+                   form.Close()
+               End Sub)
+        Assert.Equal(New String() {"1,200 円", "即決なし", "3"}, cells(0))
+        Assert.Equal(New String() {"1,500 円", "変更なし", "変更なし"}, cells(1))
         Assert.Empty(Ui.Errors)
     End Sub
 

@@ -311,9 +311,9 @@ Partial Public Class MainForm
         Me.CurrentPage += 1
         If Me.CurrentPage < Me.ListView2.Items.Count Then
             ' The check runs after the increment, and only when another item remains. Indices 0
-            ' through 10 are filled before the stop. A list of exactly 11 items finishes without
+            ' through 9 are filled before the stop. A list of exactly 10 items finishes without
             ' the message.
-            If Edition = False And Me.CurrentPage > 10 Then
+            If Edition = False And Me.CurrentPage >= 10 Then
                 System.Windows.Forms.MessageBox.Show("無料版では終了したオークションのアクセス数の取得が10件に制限されます。")
                 Me.BrowserFlag = ""
                 BrowerWrapper.ImageOn()
@@ -345,7 +345,7 @@ Partial Public Class MainForm
 
         Me.CurrentPage += 1
         If Me.CurrentPage < Me.ListView3.Items.Count Then '次のアイテムがある場合
-            If Edition = False And Me.CurrentPage > 10 Then
+            If Edition = False And Me.CurrentPage >= 10 Then
                 System.Windows.Forms.MessageBox.Show("無料版では終了したオークションのアクセス数の取得が10件に制限されます。")
                 Me.BrowserFlag = ""
                 BrowerWrapper.ImageOn()
@@ -391,7 +391,7 @@ Partial Public Class MainForm
 
         Me.CurrentPage += 1
         If Me.CurrentPage < Me.ListView4.Items.Count Then '次のアイテムがある場合
-            If Edition = False And Me.CurrentPage > 10 Then
+            If Edition = False And Me.CurrentPage >= 10 Then
                 System.Windows.Forms.MessageBox.Show("無料版では出品中オークションのアクセス数の取得が10件に制限されます。")
                 Me.BrowserFlag = ""
                 BrowerWrapper.ImageOn()
