@@ -347,6 +347,29 @@ Public Class ManagerTests
         Assert.Empty(Ui.Errors)
     End Sub
 
+    ' An auction that ended since the list was fetched can't be cancelled: its row fails and the run goes on.
+    <Fact>
+    Public Sub CancelMarksAnAuctionThatEndedMeanwhileAsFailedAndFinishes()
+        Dim done As String() = Nothing
+        Using New Site(SiteData(2).Replace("id=x100000001", "id=x100000001" & vbTab & "state=ended"))
+            Ui.Run(Sub()
+                       Dim form As MainForm = Fixtures.OpenManager()
+                       SignIn(form)
+                       Selling(form, "-", "-")
+                       Ui.OnShown(Of CancelAuction)(Sub(d)
+                                                        Ui.Click(d, "Start")
+                                                        Ui.WaitFor(Function() Ui.Messages.Contains("一括取り消し処理が完了しました。"), 60000)
+                                                        done = Statuses(d, 9)
+                                                        d.Close()
+                                                    End Sub)
+                       Ui.Click(form, "MenuItem11")
+                       form.Close()
+                   End Sub)
+        End Using
+        Assert.Equal(New String() {"失敗", "成功"}, done)
+        Assert.Empty(Ui.Errors)
+    End Sub
+
     <Fact>
     Public Sub SellingDialogsCheckTheirInputsBeforeAnythingStarts()
         Dim amounts As String() = Nothing

@@ -135,8 +135,10 @@ Public Class CancelAuction
 
         '最終ページ
         If BrowserFlag = "CancelAuctionNext" Then
-            ListView.Items(CurrentItem).SubItems(9).Text = "成功"
-            ProgressBar1.Value += 1
+            If ListView.Items(CurrentItem).SubItems(9).Text <> "失敗" Then
+                ListView.Items(CurrentItem).SubItems(9).Text = "成功"
+                ProgressBar1.Value += 1
+            End If
             CurrentItem += 1
             System.GC.Collect()
             If CurrentItem < ListView.Items.Count Then
