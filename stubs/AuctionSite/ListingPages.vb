@@ -180,6 +180,11 @@ Partial Public Class Pages
         If Not Integer.TryParse(r.Field("ClosingTime"), hour) OrElse hour < 0 OrElse hour > 23 Then hour = 22
         a.EndTime = EndTime(days, hour)
         a.Pictures.AddRange(UploadedUrls(r.Field("imgkey")))
+        Dim old As Auction = S.FindAuction(r.Field("aID"))        ' a re-listing (ManagerPages) keeps the pictures
+        If old IsNot Nothing AndAlso old.Seller = user Then
+            a.Origin = old.Id
+            a.Pictures.AddRange(old.Pictures)
+        End If
         Integer.TryParse(r.Field("featuredAmount"), a.Featured)
         a.Flags.AddRange(FlagNames.Where(Function(f) r.Field(f) <> ""))
         Dim key As String = S.NewKey()

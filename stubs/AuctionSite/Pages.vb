@@ -40,6 +40,11 @@ Partial Public Class Pages
             Case p = "/f/imgup/done" : Return UploadDone(r)
             Case p.StartsWith("/f/img/") : Return Picture(p.Substring(7))
             Case p.StartsWith("/jp/auction/") : Return AuctionPage(p.Substring(12))
+            Case p = "/jp/show/mystatus" AndAlso (r.Field("select") = "selling" OrElse r.Field("select") = "closed") : Return SellerList(r)
+            Case p = "/jp/show/closeauction", p = "/jp/show/cancelauction" : Return EndAuction(r, p = "/jp/show/cancelauction")
+            Case p = "/jp/show/updateauction" : Return UpdatePage(r)
+            Case p = "/jp/config/featured" : Return FeaturePage(r)
+            Case p = "/jp/show/resubmit" : Return ResubmitForm(r)
             Case p = "/jp/show/mystatus" : Return MyStatus(r)
             Case p = "/show/billing" : Return Billing(r)
         End Select

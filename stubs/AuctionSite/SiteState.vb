@@ -21,6 +21,7 @@ Public Class Auction
     Public Access, Watch, Featured As Integer
     Public Flags As New List(Of String)                         ' option check boxes set, e.g. AutoExtension
     Public Server As Integer = 1                                ' N of the pageinfoN / editN hosts
+    Public Origin As String = ""                                ' the ended auction this one re-lists
 End Class
 
 ' Pictures posted to the upload server for one listing, kept under one key.
