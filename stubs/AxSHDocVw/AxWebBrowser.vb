@@ -167,8 +167,14 @@ Namespace AxSHDocVw
             _view.Text = text.Text.ToString()
             _view.Links.Clear()
             Dim shown As Integer = 0
+            ' Mono's LinkLabel fails to paint more than 32 pieces (the text's lines, cut at the links' ends):
+            ' links past that stay plain text.
+            Dim cuts As New SortedSet(Of Integer)(Enumerable.Range(0, _view.Text.Length).Where(Function(i) _view.Text(i) = vbLf).Select(Function(i) i + 1))
+            cuts.UnionWith({0, _view.Text.Length})
             For Each link As Tuple(Of Integer, Integer, Element) In text.Links
                 If link.Item1 < shown OrElse link.Item1 + link.Item2 > _view.Text.Length Then Continue For
+                cuts.UnionWith({link.Item1, link.Item1 + link.Item2})
+                If cuts.Count > 33 Then Exit For
                 _view.Links.Add(link.Item1, link.Item2, link.Item3)
                 shown = link.Item1 + link.Item2
             Next
