@@ -7,14 +7,15 @@ Partial Public Class Pages
     Private Const AuctionUrl As String = "http://page.auctions.yahoo.co.jp/jp/auction/"
     Private Shared ReadOnly PaidFlags As String() = {"boldSelected", "highlightlistingSelected", "wrappingSelected"}
 
-    ' mystatus?select=selling | closed&hasWinner=1|0, page apg (from 1); past the last page the list's empty text.
+    ' mystatus?select=selling | closed&hasWinner=1|0, page apg (from 1): the open auctions, the soonest ending
+' first, or the ended ones, the latest first; past the last page the list's empty text.
     Private Function SellerList(ByVal r As Request) As Response
         Dim user As String = SignedIn(r)
         If user Is Nothing Then Return NeedLogin(r)
         Dim selling As Boolean = r.Field("select") = "selling", won As Boolean = r.Field("hasWinner") = "1", apg As Integer
         If Not Integer.TryParse(r.Field("apg"), apg) OrElse apg < 1 Then apg = 1
         Dim items As List(Of Auction) = S.Auctions.Where(Function(a) a.Seller = user AndAlso
-            If(selling, a.State = "open", a.State = "ended" AndAlso (a.Winner <> "") = won)).ToList()
+            If(selling, a.State = "open", a.State = "ended" AndAlso (a.Winner <> "") = won)).OrderBy(Function(a) If(selling, 1, -1) * a.EndTime.Ticks).ToList()
         Dim title As String = If(selling, "出品中のオークション", If(won, "終了分（落札者あり）", "終了分（落札者なし）"))
         Dim first As Integer = (apg - 1) * RowsPerPage, shown As List(Of Auction) = items.Skip(first).Take(RowsPerPage).ToList()
         If shown.Count = 0 Then Return Page(title, "<H1>" & title & "</H1><P>" & If(selling, "出品中の", "終了した") & "オークションはありません。</P>")
