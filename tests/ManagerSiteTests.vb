@@ -68,30 +68,18 @@ Public Class ManagerSiteTests
         Assert.Empty(Ui.Errors)
     End Sub
 
-    <Fact>
-    Public Sub EndedListWithAWinnerFillsOverTwoPagesAndStops()
-        Using New Site(Auctions(1, 11, Ended & "|current=2500|bids=3|bidder=b1|winner=b1") & Auctions(2, 1, Ended) & Auctions(3, 1, ""))
+    ' F6 and F7: the ended auctions with a winner, and those without, each list on its own.
+    <Theory>
+    <InlineData("MenuItem_getReSubmitList1", "ListView2", "|bids=3|bidder=b1|winner=b1", "b1")>
+    <InlineData("MenuItem_getReSubmitList2", "ListView3", "", "-")>
+    Public Sub EndedListFillsOverTwoPagesAndStops(ByVal menu As String, ByVal name As String, ByVal won As String, ByVal bidder As String)
+        Using New Site(Auctions(1, 11, Ended & "|current=2500" & won) & Auctions(2, 1, Ended & If(won = "", "|bids=1|bidder=b2|winner=b2", "")) & Auctions(3, 1, ""))
             Ui.Run(Sub()
                        Dim form As AuctionMagicManager.MainForm = Fixtures.OpenManager()
-                       Dim list As ListView = Fetch(form, "MenuItem_getReSubmitList1", "ListView2")
+                       Dim list As ListView = Fetch(form, menu, name)
                        Assert.Equal(11, list.Items.Count)
                        Assert.Equal(3, Ui.Get(form, "CurrentPage"))
-                       Assert.Equal({"x100000011", "品1-11", "2,500 円", "1月 31日 22時 0分", "b1", "http://edit.auctions.yahoo.co.jp/jp/show/resubmit?aID=x100000011", "-", "-"}, Row(list, "x100000011"))
-                       form.Close()
-                   End Sub)
-        End Using
-        Assert.Empty(Ui.Errors)
-    End Sub
-
-    <Fact>
-    Public Sub EndedListWithoutAWinnerFillsOverTwoPagesAndStops()
-        Using New Site(Auctions(1, 11, Ended) & Auctions(2, 1, Ended & "|bids=1|bidder=b1|winner=b1") & Auctions(3, 1, ""))
-            Ui.Run(Sub()
-                       Dim form As AuctionMagicManager.MainForm = Fixtures.OpenManager()
-                       Dim list As ListView = Fetch(form, "MenuItem_getReSubmitList2", "ListView3")
-                       Assert.Equal(11, list.Items.Count)
-                       Assert.Equal(3, Ui.Get(form, "CurrentPage"))
-                       Assert.Equal({"x100000001", "品1-1", "1,000 円", "1月 31日 22時 0分", "-", "http://edit.auctions.yahoo.co.jp/jp/show/resubmit?aID=x100000001", "-", "-"}, Row(list, "x100000001"))
+                       Assert.Equal({"x100000011", "品1-11", "2,500 円", "1月 31日 22時 0分", bidder, "http://edit.auctions.yahoo.co.jp/jp/show/resubmit?aID=x100000011", "-", "-"}, Row(list, "x100000011"))
                        form.Close()
                    End Sub)
         End Using
