@@ -180,7 +180,7 @@ Partial Public Class Pages
         If Not Integer.TryParse(r.Field("ClosingTime"), hour) OrElse hour < 0 OrElse hour > 23 Then hour = 22
         a.EndTime = EndTime(days, hour)
         a.Pictures.AddRange(UploadedUrls(r.Field("imgkey")))
-        Dim old As Auction = S.FindAuction(r.Field("aID"))        ' a re-listing (ManagerPages) keeps the pictures
+        Dim old As Auction = S.FindAuction(r.Field("aID"))        ' a re-listing (ManagerPages): its pictures, its origin
         If old IsNot Nothing AndAlso old.Seller = user Then
             a.Origin = old.Id
             a.Pictures.AddRange(old.Pictures)
