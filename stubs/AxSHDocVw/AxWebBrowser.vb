@@ -26,12 +26,10 @@ Namespace AxSHDocVw
         Private ReadOnly _ui As New Control()
         Private ReadOnly _history As New List(Of Request)
         Private _historyIndex As Integer = -1
-        Private ReadOnly _page As New Panel With {.Dock = DockStyle.Fill, .AutoScroll = True, .BackColor = Drawing.Color.White}
-        Private WithEvents _view As New LinkLabel With {.AutoSize = True, .UseMnemonic = False, .Location = New Drawing.Point(4, 4)}
+        Private ReadOnly _page As New FlowLayoutPanel With {.Dock = DockStyle.Fill, .AutoScroll = True, .BackColor = Drawing.Color.White, .FlowDirection = FlowDirection.TopDown, .WrapContents = False}
 
         Public Sub New()
             Dim handle As IntPtr = _ui.Handle
-            _page.Controls.Add(_view)
             Controls.Add(_page)
         End Sub
 
@@ -161,33 +159,34 @@ Namespace AxSHDocVw
             Raise(Sub() RaiseEvent StatusTextChange(Me, New DWebBrowserEvents2_StatusTextChangeEvent(text)))
         End Sub
 
-        ' The plain view: the page's text with its links.
+        ' The plain view: the page's text a line at a time, each line a label with its links (one label
+        ' for the whole page would pass the 32 pieces of text that Mono's LinkLabel can paint).
         Private Sub ShowPage(ByVal text As PageText)
-            _view.MaximumSize = New Drawing.Size(Math.Max(_page.ClientSize.Width - 24, 100), 0)
-            _view.Text = text.Text.ToString()
-            _view.Links.Clear()
-            Dim shown As Integer = 0
-            ' Mono's LinkLabel fails to paint more than 32 pieces (the text's lines, cut at the links' ends):
-            ' links past that stay plain text.
-            Dim cuts As New SortedSet(Of Integer)(Enumerable.Range(0, _view.Text.Length).Where(Function(i) _view.Text(i) = vbLf).Select(Function(i) i + 1))
-            cuts.UnionWith({0, _view.Text.Length})
-            For Each link As Tuple(Of Integer, Integer, Element) In text.Links
-                If link.Item1 < shown OrElse link.Item1 + link.Item2 > _view.Text.Length Then Continue For
-                cuts.UnionWith({link.Item1, link.Item1 + link.Item2})
-                If cuts.Count > 33 Then Exit For
-                _view.Links.Add(link.Item1, link.Item2, link.Item3)
-                shown = link.Item1 + link.Item2
+            _page.SuspendLayout()
+            For Each old As Control In _page.Controls.Cast(Of Control)().ToList()
+                old.Dispose()
             Next
+            Dim start As Integer = 0
+            For Each line As String In text.Text.ToString().Split(ControlChars.Lf)
+                Dim label As New LinkLabel With {.AutoSize = True, .UseMnemonic = False, .Text = line, .Margin = New Padding(4, 1, 4, 1)}
+                label.Links.Clear()
+                Dim shown As Integer = start
+                For Each link As Tuple(Of Integer, Integer, Element) In text.Links
+                    If link.Item1 < shown OrElse link.Item1 + link.Item2 > start + line.Length OrElse label.Links.Count = 15 Then Continue For
+                    label.Links.Add(link.Item1 - start, link.Item2, link.Item3)
+                    shown = link.Item1 + link.Item2
+                Next
+                AddHandler label.LinkClicked, AddressOf View_LinkClicked
+                _page.Controls.Add(label)
+                start += line.Length + 1
+            Next
+            _page.ResumeLayout()
         End Sub
 
-        Private Sub View_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles _view.LinkClicked
+        Private Sub View_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs)
             CType(e.Link.LinkData, Element).click()
         End Sub
 
-        Protected Overrides Sub OnResize(ByVal e As EventArgs)
-            MyBase.OnResize(e)
-            _view.MaximumSize = New Drawing.Size(Math.Max(_page.ClientSize.Width - 24, 100), 0)
-        End Sub
 
         Protected Overrides Sub Dispose(ByVal disposing As Boolean)
             _navigation += 1
