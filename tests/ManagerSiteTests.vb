@@ -44,13 +44,6 @@ Public Class ManagerSiteTests
         Return statuses
     End Function
 
-    ' The auction's page as the site serves it now.
-    Private Shared Function AuctionPage(ByVal site As Site, ByVal id As String) As String
-        Using web As New Net.WebClient With {.Proxy = New Net.WebProxy(site.Url)}
-            Return Text.Encoding.GetEncoding("euc-jp").GetString(web.DownloadData("http://page.auctions.yahoo.co.jp/jp/auction/" & id))
-        End Using
-    End Function
-
     <Fact>
     Public Sub SellingListFillsOverTwoPagesAndStops()
         Using New Site(Auctions(1, 11, "current=1500|bids=2|bidder=b1|server=3|watch=4") & Auctions(2, 1, "") & Auctions(3, 1, Ended) &
@@ -154,7 +147,7 @@ Public Class ManagerSiteTests
                            End Sub))
                        form.Close()
                    End Sub)
-            Dim page As String = AuctionPage(site, "x100000001")
+            Dim page As String = site.AuctionPage("x100000001")
             Assert.Matches("<DIV>元の説明<P>（.* 追加）<BR>追記<br>二行目</P></DIV>", page)
             Assert.Contains("<TR><TH>オプション</TH><TD>boldSelected</TD></TR>", page)
         End Using
@@ -179,8 +172,8 @@ Public Class ManagerSiteTests
                                                End Sub))
                        form.Close()
                    End Sub)
-            Assert.Contains("<TR><TH>注目のオークション</TH><TD>100 円</TD></TR>", AuctionPage(site, "x100000001"))
-            Assert.Contains("<TR><TH>注目のオークション</TH><TD>95 円</TD></TR>", AuctionPage(site, "x200000001"))
+            Assert.Contains("<TR><TH>注目のオークション</TH><TD>100 円</TD></TR>", site.AuctionPage("x100000001"))
+            Assert.Contains("<TR><TH>注目のオークション</TH><TD>95 円</TD></TR>", site.AuctionPage("x200000001"))
         End Using
         Assert.Empty(Ui.Errors)
     End Sub
@@ -201,7 +194,7 @@ Public Class ManagerSiteTests
                        form.Close()
                    End Sub)
             Assert.Equal("品3-1", fresh)
-            Dim page As String = AuctionPage(site, "x300000002")
+            Dim page As String = site.AuctionPage("x300000002")
             Assert.Contains("<TR><TH>即決価格</TH><TD>3,000 円</TD></TR>", page)
             Assert.Contains("boldSelected", page)
             Assert.Contains("<IMG src=""http://pictures.example/1.jpg"" width=120>", page)

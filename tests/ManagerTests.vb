@@ -77,13 +77,6 @@ Public Class ManagerTests
         Assert.True(Ui.WaitFor(Function() CStr(pane.LocationURL) = "http://auctions.yahoo.co.jp/jp/"))
     End Sub
 
-    ' The auction's page as the site serves it.
-    Private Shared Function AuctionPage(ByVal site As Site, ByVal id As String) As String
-        Using web As New Net.WebClient With {.Proxy = New Net.WebProxy(site.Url)}
-            Return System.Text.Encoding.GetEncoding("euc-jp").GetString(web.DownloadData("http://page.auctions.yahoo.co.jp/jp/auction/" & id))
-        End Using
-    End Function
-
     Private Shared Function Statuses(ByVal d As Form, ByVal column As Integer) As String()
         Return CType(Ui.Get(d, "ListView"), ListView).Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(column).Text).ToArray()
     End Function
@@ -129,10 +122,10 @@ Public Class ManagerTests
                        Assert.Equal(New String() {"成功", "強制ストップ"}, done)
                        form.Close()
                    End Sub)
-            Dim pages As String() = {AuctionPage(site, "x100000001"), AuctionPage(site, "x100000002")}
+            Dim pages As String() = {site.AuctionPage("x100000001"), site.AuctionPage("x100000002")}
             Assert.Contains(pages, Function(p) p.Contains("<TITLE>辞書") AndAlso Not p.Contains("<IMG"))
             Assert.Contains(pages, Function(p) p.Contains("<TITLE>写真集") AndAlso p.Contains("<IMG"))
-            Assert.DoesNotContain("写真集", AuctionPage(site, "x100000003"))
+            Assert.DoesNotContain("写真集", site.AuctionPage("x100000003"))
         End Using
         Assert.Empty(Ui.Errors)
     End Sub

@@ -241,6 +241,13 @@ Public NotInheritable Class Site
         Environment.SetEnvironmentVariable("AUCTION_SITE", Url)
     End Sub
 
+    ''' <summary>The auction's page as the site serves it now.</summary>
+    Public Function AuctionPage(ByVal id As String) As String
+        Using web As New Net.WebClient With {.Proxy = New Net.WebProxy(Url)}
+            Return Text.Encoding.GetEncoding("euc-jp").GetString(web.DownloadData("http://page.auctions.yahoo.co.jp/jp/auction/" & id))
+        End Using
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Server.Kill()
         Server.WaitForExit()
