@@ -452,6 +452,35 @@ Public Class ManagerTests
         Assert.Empty(Ui.Errors)
     End Sub
 
+    Private Shared Function Cells(ByVal form As MainForm, ByVal list As String) As String()
+        Return CType(Ui.Get(form, list), ListView).Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(c) c.Text).ToArray()
+    End Function
+
+    ' The list parsers on the markup the site may send besides its plainest: the "middle" variant, links in
+    ' the cells, U+2010 for no watch, a coloured time left, and an extra link before the re-listing one.
+    <Fact>
+    Public Sub ListParsersReadLinkedCellsColouredTimesAndBothMarkupVariants()
+        Dim block As String = "<!--" & vbLf & "LISTING" & vbLf & "-->{0}<!--" & vbLf & "/LISTING" & vbLf & "-->"
+        Ui.Run(Sub()
+                   Dim form As MainForm = Fixtures.OpenManager()
+                   Ui.Call(form, "getSellingList", String.Format(block, "<TR bgColor=#ffffff><TD align=middle>x1</TD><TD><A href=""p"">品1</A></TD>" &
+                       "<TD noWrap align=right><B>2,000 円</B></TD><TD noWrap align=middle>a</TD><TD noWrap align=middle>b</TD><TD noWrap align=middle>‐</TD>" &
+                       "<TD noWrap align=middle><A href=""h"">3</A></TD><TD noWrap align=middle><A href=""u"">b9</A></TD>" &
+                       "<TD noWrap align=right><FONT color=red>5 時間</FONT><A name=t></A></TD><TD>[<A href=""http://pageinfo12.auctions.yahoo.co.jp/"">編集</A>]</TD></TR>"))
+                   Assert.Equal(New String() {"x1", "品1", "2,000 円", "3", "b9", "5 時間", "12", "-", "0"}, Cells(form, "ListView4"))
+                   Ui.Call(form, "getReSubmitList1", String.Format(block, "<TR><TD><INPUT type=checkbox value=x2 name=aidlist></TD><TD><A href=""p"">品2</A></TD>" &
+                       "<TD noWrap align=right><B>1,500 円</B></TD><TD noWrap align=right>1月 15日 22時 5分</TD><TD><A href=""u"">b1</A></TD><TD><A href=""c"">連絡</A></TD>" &
+                       "<TD><A href=""r"">評価</A></TD><TD><A href=""x"">他</A></TD><TD><A href=""http://edit/resubmit?aID=x2"">再出品</A></TD></TR>"))
+                   Assert.Equal(New String() {"x2", "品2", "1,500 円", "1月 15日 22時 5分", "b1", "http://edit/resubmit?aID=x2", "-", "-"}, Cells(form, "ListView2"))
+                   Ui.Call(form, "getReSubmitList2", String.Format(block, "<TR><TD><INPUT type=checkbox value=x3 name=aidlist></TD><TD><A href=""p"">品3</A></TD>" &
+                       "<TD noWrap align=right><B>1,000 円</B></TD><TD noWrap align=right>1月 14日 21時 0分</TD><TD noWrap align=middle><A href=""s"">状態</A></TD>" &
+                       "<TD><A href=""http://edit/resubmit?aID=x3"">再出品</A></TD></TR>"))
+                   Assert.Equal(New String() {"x3", "品3", "1,000 円", "1月 14日 21時 0分", "状態", "http://edit/resubmit?aID=x3", "-", "-"}, Cells(form, "ListView3"))
+                   form.Close()
+               End Sub)
+        Assert.Empty(Ui.Errors)
+    End Sub
+
     <Fact>
     Public Sub StringControlReadsBetweenMarkersAndMovesOnlyPastWhatItRead()
         Dim src As String = "<TD>a</TD><TD></TD><TD>c</TD>"
