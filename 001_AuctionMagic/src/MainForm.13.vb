@@ -152,7 +152,7 @@ Partial Public Class MainForm
 			savecnt += 1
 		End If
 		For Each th In System.IO.Directory.GetFiles(Me.Directory & "\Data\" & SaveCategory.SelectedItem.ToString)
-			If th Like defaultfile & "-###" & ".amx" Then
+			If th.Replace("/", "\") Like defaultfile.Replace("/", "\") & "-###" & ".amx" Then
 				savecnt += 1
 			End If
 		Next

@@ -355,6 +355,7 @@ Partial Public Class MainForm
             Me.InputSellingData(Me.DefaultData)
             Me.ReloadShipValue()
             Me.Text = ("おまかせ君エディター " & Me.Version & " - 新規ファイル")
+            Me.CurrentFile = ""
             Me.DummyChar = &H61
         End If
     End Sub
