@@ -151,7 +151,7 @@ Partial Public Class MainForm
             Case Else
 
                 '出品画面エラー（再出品）
-                If VisibleCheck() = True Then
+                If BrowserFlag <> "" AndAlso VisibleCheck() = True Then
                     ' When VisibleCheck is True the step flags below are skipped, and BrowserFlag
                     ' keeps its value for Retry.
                     Retry()
