@@ -56,14 +56,17 @@ Public Class EditorTests
     <Fact>
     Public Sub StartAppliesTheSettingsAndTheCategoryList()
         File.WriteAllText(DataFile("category.dat"), " 腕時計<>2084<>http://list.auctions.yahoo.co.jp/jp/show/submit?category=2084&cc=jp" & vbCrLf, SJIS)
-        Ui.Run(Sub()
-                   Dim form As AuctionMagic.MainForm = Fixtures.OpenEditor()
-                   Assert.Equal("seller", Ui.Get(form, "UserID"))
-                   Dim row As ListViewItem = Ctl(Of ListView)(form, "CategoryList").Items(0)
-                   Assert.Equal(New String() {" 腕時計", "2084"}, {row.Text, row.SubItems(1).Text})
-                   Assert.Equal(1, Ui.Messages.Count)
-                   form.Close()
-               End Sub)
+        Using New Site()
+            Ui.Run(Sub()
+                       Dim form As AuctionMagic.MainForm = Fixtures.OpenEditor()
+                       Assert.True(Ui.WaitFor(Function() Shown(form).Contains("お使いのバージョン：edit1.80")))
+                       Assert.Equal("seller", Ui.Get(form, "UserID"))
+                       Dim row As ListViewItem = Ctl(Of ListView)(form, "CategoryList").Items(0)
+                       Assert.Equal(New String() {" 腕時計", "2084"}, {row.Text, row.SubItems(1).Text})
+                       Assert.Equal(1, Ui.Messages.Count)
+                       form.Close()
+                   End Sub)
+        End Using
         Assert.Empty(Ui.Errors)
     End Sub
 
@@ -197,6 +200,7 @@ Public Class EditorTests
                    Assert.True(Ui.WaitFor(Function() com.Text.StartsWith("<font")))
                    Assert.StartsWith("<font color=""red""><b>see</b></font> <a", com.Text)
                    Ui.Click(form, "HtmlPreview")
+                   Assert.True(Ui.WaitFor(Function() Shown(form).StartsWith("出品先：指定されていません。")))
                    Dim html As String = File.ReadAllText(Path.Combine(Ui.Install, "Buffer.html"), SJIS)
                    Assert.StartsWith("出品先：指定されていません。<br><br><center><a href=""" & a & """", html)
                    Assert.Contains("</center><font color=""red""><b>see</b></font>", html)
@@ -206,6 +210,41 @@ Public Class EditorTests
                    Assert.Equal(0, list.Items.Count)
                    form.Close()
                End Sub)
+        Assert.Empty(Ui.Errors)
+    End Sub
+
+    ' Job 6: step 2 shows the category pages in the browser pane; a leaf picked there is looked up by the second
+    ' browser and, on yes, listed and kept in category.dat; 削除 and 全消去 rewrite the file.
+    <Fact>
+    Public Sub CategoriesArePickedInTheBrowserPaneAndKept()
+        Using New Site()
+            Ui.Run(Sub()
+                       Dim form As AuctionMagic.MainForm = Fixtures.OpenEditor()
+                       Dim list As ListView = Ctl(Of ListView)(form, "CategoryList")
+                       Ctl(Of TabControl)(form, "TabControl1").SelectedIndex = 1
+                       ClickLink(form, "コンピュータ")
+                       ClickLink(form, "パソコン")
+                       Ui.Answers.Enqueue(DialogResult.Yes)
+                       ClickLink(form, "ノートパソコン")
+                       Assert.True(Ui.WaitFor(Function() list.Items.Count = 1))
+                       Assert.Equal("コンピュータ > パソコン > ノートパソコン　　" & vbCrLf & vbCrLf & "このカテゴリをリストに追加しますか？", Ui.Messages.Last)
+                       Assert.Equal("2084005001", Ctl(Of TextBox)(form, "AucCategory").Text)
+                       Assert.Equal({" コンピュータ > パソコン > ノートパソコン<>2084005001<>http://list.auctions.yahoo.co.jp/jp/show/submit?category=2084005001&cc=jp"}, File.ReadAllLines(DataFile("category.dat"), SJIS))
+                       Ui.Answers.Enqueue(DialogResult.No)
+                       ClickLink(form, "デスクトップ")
+                       Assert.True(Ui.WaitFor(Function() Ui.Messages.Count = 3))
+                       Ui.Answers.Enqueue(DialogResult.Yes)
+                       ClickLink(form, "デスクトップ")
+                       Assert.True(Ui.WaitFor(Function() list.Items.Count = 2))
+                       list.Items(0).Selected = True
+                       Ui.Click(form, "CateDel")
+                       Assert.Equal(1, File.ReadAllLines(DataFile("category.dat"), SJIS).Length)
+                       Ui.Answers.Enqueue(DialogResult.Yes)
+                       Ui.Click(form, "CateAllDel")
+                       Assert.Equal(0, File.ReadAllLines(DataFile("category.dat"), SJIS).Length)
+                       form.Close()
+                   End Sub)
+        End Using
         Assert.Empty(Ui.Errors)
     End Sub
 
@@ -261,6 +300,83 @@ Public Class EditorTests
                    Assert.True(Ctl(Of Control)(form, "DummyChk").Visible)
                    form.Close()
                End Sub)
+        Assert.Empty(Ui.Errors)
+    End Sub
+
+    ' Job 8: 出品スタート!!! with a picture and 即出品 off: the listing form asks for the sign-in on the way, the picture
+    ' is uploaded, the flow stops at the preview, and the button lists the auction with its picture.
+    <Fact>
+    Public Sub ListingSignsInUploadsAndStopsAtThePreviewUntilTheButton()
+        Dim a As String = Picture("a.jpg")
+        Using site As New Site()
+            Ui.Run(Sub()
+                       Dim form As AuctionMagic.MainForm = FilledListing("Camera")
+                       Drop(form, a)
+                       Ctl(Of TabControl)(form, "TabControl1").SelectedIndex = 4
+                       Ui.Click(form, "Button7")
+                       Dim submit As Control = Ctl(Of Control)(form, "SubmitButton")
+                       Assert.True(Ui.WaitFor(Function() submit.Visible))
+                       Assert.Equal("最終確認を行い出品してください！", Ctl(Of Control)(form, "StatusLabel").Text)
+                       Assert.Contains("タイトル Camera", Shown(form))
+                       Ui.Click(form, "SubmitButton")
+                       Assert.True(Ui.WaitFor(Function() Shown(form).Contains("出品が完了しました。")))
+                       Dim web As New Net.WebClient With {.Proxy = New Net.WebProxy(site.Url), .Encoding = Encoding.UTF8}
+                       Dim page As String = web.DownloadString("http://page.auctions.yahoo.co.jp/jp/auction/x100000001")
+                       Assert.Contains("Camera", page)
+                       Assert.Equal(1, page.Split({"<IMG"}, StringSplitOptions.None).Length - 1)
+                       form.Close()
+                   End Sub)
+        End Using
+        Assert.Empty(Ui.Errors)
+    End Sub
+
+    ' Job 8's rules: with 即出品 on the listing goes through by itself; the site's input errors stop it with a
+    ' message; キャンセル stops it at the next page.
+    <Fact>
+    Public Sub ListingGoesThroughStopsOnInputErrorsAndCancels()
+        Using New Site()
+            Ui.Run(Sub()
+                       Dim form As AuctionMagic.MainForm = FilledListing("Lens")
+                       Dim status As Control = Ctl(Of Control)(form, "StatusLabel")
+                       Ctl(Of TabControl)(form, "TabControl1").SelectedIndex = 4
+                       Ctl(Of CheckBox)(form, "FinalCheck").Checked = True
+                       Ui.Click(form, "Button7")
+                       Assert.True(Ui.WaitFor(Function() status.Text = "出品処理を完了しました"))
+                       Assert.Contains("オークションID：x100000001", Shown(form))
+                       Ctl(Of TextBox)(form, "AucTitle").Text = "  "
+                       Ui.Click(form, "Button7")
+                       Assert.True(Ui.WaitFor(Function() status.Text = "エラーメッセージがあります"))
+                       Assert.Equal("入力された出品データに不備があります。", Ui.Messages.Last)
+                       Ctl(Of TextBox)(form, "AucTitle").Text = "Lens 2"
+                       Ui.Click(form, "Button7")
+                       Ui.Click(form, "Button5")
+                       Ui.Pump(2000)
+                       Assert.Equal("出品処理をキャンセルしました", status.Text)
+                       Assert.StartsWith("商品の出品", Shown(form))
+                       form.Close()
+                   End Sub)
+        End Using
+        Assert.Empty(Ui.Errors)
+    End Sub
+
+    ' Job 10: the リンク menu shows the site's pages in the browser pane, signing in with the saved account.
+    <Fact>
+    Public Sub LinkMenuShowsTheSitePages()
+        Using New Site()
+            Ui.Run(Sub()
+                       Dim form As AuctionMagic.MainForm = Fixtures.OpenEditor()
+                       Dim top As String = "オークション" & vbCrLf & "ようこそ seller さん"
+                       Dim pages As String(,) = {{"MenuItem18", top}, {"MenuItem31", "マイ・オークション" & vbCrLf & "seller さん"}, {"MenuItem33", "出品中のオークション"},
+                           {"MenuItem34", "終了分（落札者あり）"}, {"MenuItem20", "終了分（落札者なし）"}, {"MenuItem32", "ウォッチリスト"}, {"MenuItem35", "入札中のオークション"},
+                           {"MenuItem36", "落札分"}, {"MenuItem21", "ご利用明細"}, {"MenuItem15", top}, {"MenuItem19", "オークション" & vbCrLf & "ログイン"}}
+                       For i As Integer = 0 To pages.GetUpperBound(0)
+                           Ui.Click(form, pages(i, 0))
+                           Dim marker As String = pages(i, 1)
+                           Assert.True(Ui.WaitFor(Function() Shown(form).StartsWith(marker)), marker)
+                       Next
+                       form.Close()
+                   End Sub)
+        End Using
         Assert.Empty(Ui.Errors)
     End Sub
 
@@ -331,6 +447,35 @@ Public Class EditorTests
         Assert.Equal({" B<>2<>u2", " A<>1<>u1"}, File.ReadAllLines(DataFile("category.dat"), SJIS))
         Assert.Empty(Ui.Errors)
     End Sub
+
+    ' The text of the page the browser pane shows.
+    Private Shared Function Shown(ByVal form As Object) As String
+        Dim doc As Object = CType(Ui.Get(form, "AxWebBrowser1"), AxSHDocVw.AxWebBrowser).Document
+        Return If(doc Is Nothing, "", CStr(doc.body.innerText))
+    End Function
+
+    ' Clicks the link with the given text on the page the browser pane shows, as the user does.
+    Private Shared Sub ClickLink(ByVal form As Object, ByVal text As String)
+        Assert.True(Ui.WaitFor(Function() Shown(form).Contains(text)))
+        For Each a As Object In CType(Ui.Get(form, "AxWebBrowser1"), AxSHDocVw.AxWebBrowser).Document.getElementsByTagName("a")
+            If CStr(a.innerText) = text Then
+                a.click()
+                Return
+            End If
+        Next
+        Throw New InvalidOperationException("no link " & text)
+    End Sub
+
+    ' Opens the editor with a listing that passes step 5's checks.
+    Private Function FilledListing(ByVal title As String) As AuctionMagic.MainForm
+        Dim form As AuctionMagic.MainForm = Fixtures.OpenEditor()
+        Ctl(Of TextBox)(form, "AucTitle").Text = title
+        Ctl(Of TextBox)(form, "AucCom").Text = "text"
+        Ctl(Of TextBox)(form, "AucCategory").Text = "2084005001"
+        Ctl(Of TextBox)(form, "StartPrice").Text = "900"
+        Ctl(Of CheckBox)(form, "chkypmOK").Checked = True
+        Return form
+    End Function
 
     Private Function DataFile(ByVal name As String) As String
         Return Path.Combine(Ui.Install, "Data", name)
