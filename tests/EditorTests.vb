@@ -386,12 +386,7 @@ Public Class EditorTests
     <Fact>
     Public Sub ListingsAreAddedToBatchFolders()
         Ui.Run(Sub()
-                   Dim form As AuctionMagic.MainForm = Fixtures.OpenEditor()
-                   Ctl(Of TextBox)(form, "AucTitle").Text = "bag`"
-                   Ctl(Of TextBox)(form, "AucCom").Text = "text"
-                   Ctl(Of TextBox)(form, "AucCategory").Text = "2084"
-                   Ctl(Of TextBox)(form, "StartPrice").Text = "900"
-                   Ctl(Of CheckBox)(form, "chkypmOK").Checked = True
+                   Dim form As AuctionMagic.MainForm = FilledListing("bag`")
                    Ctl(Of TabControl)(form, "TabControl1").SelectedIndex = 4
                    Ctl(Of TextBox)(form, "TextBox1").Text = "box1"
                    Ui.Click(form, "Button9")
