@@ -22,4 +22,4 @@ if ! (exec 3<>"/dev/tcp/127.0.0.1/$port") 2>/dev/null; then
   done
 fi
 cd "$here/install"
-MONO_IOMAP=all exec mono "$exe" "$@"
+MONO_IOMAP=all MONO_MWF_SCALING=disable exec mono "$exe" "$@"

@@ -18,5 +18,5 @@ fi
 dotnet build AuctionMagic.slnx -nologo -v q
 
 cd tests/bin
-xvfb-run -a -s "-screen 0 1280x1024x24" env MONO_IOMAP=all \
+xvfb-run -a -s "-screen 0 1280x1024x24" env MONO_IOMAP=all MONO_MWF_SCALING=disable \
   mono xunit.console.exe Tests.dll -parallel none -noshadow -appdomains denied "$@"
