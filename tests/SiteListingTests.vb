@@ -1,5 +1,6 @@
-' The editor's jobs on the stand-in site: sign-in, the category lookup and listing, each through the editor's
-' own menus, buttons and DocumentComplete handlers on the stand-in browser, with a fresh site for each test.
+' The editor's jobs on the stand-in site that EditorTests leaves: a refused sign-in, and a listing with a
+' picture that goes through by itself and is then selling; each through the editor's own menus, buttons and
+' DocumentComplete handlers on the stand-in browser, with a fresh site for each test.
 Public Class SiteListingTests
     Implements IDisposable
 
@@ -50,19 +51,6 @@ Public Class SiteListingTests
         Shows(browser, "http://openuser.auctions.yahoo.co.jp/jp/show/mystatus?select=selling", title)
     End Sub
 
-    <Fact>
-    Public Sub LoginMenuSignsInWithTheSavedAccount()
-        Ui.Run(Sub()
-                   Dim form As AuctionMagic.MainForm = Fixtures.OpenEditor()
-                   Ui.Click(form, "MenuItem18")
-                   Shows(BrowserOf(form), "http://auctions.yahoo.co.jp/jp", "ようこそ seller さん")
-                   Assert.Equal(1, Ui.Get(form, "LoginCounter"))
-                   form.Close()
-               End Sub)
-        Assert.Empty(Ui.Messages.Skip(1))
-        Assert.Empty(Ui.Errors)
-    End Sub
-
     ' A wrong password brings the sign-in page back with the site's message, and the editor stops there.
     <Fact>
     Public Sub LoginMenuStopsAtTheSignInPageWhenThePasswordIsWrong()
@@ -73,41 +61,6 @@ Public Class SiteListingTests
                    Shows(BrowserOf(form), "https://login.yahoo.co.jp/config/login", "IDまたはパスワードが違います。")
                    Ui.Pump(1500)
                    Assert.Equal(1, Ui.Get(form, "LoginCounter"))
-                   form.Close()
-               End Sub)
-        Assert.Empty(Ui.Errors)
-    End Sub
-
-    ' Step 2: the portal's category page, down the site's tree to a leaf; the editor looks the code up and
-    ' adds the category with its path to its list.
-    <Fact>
-    Public Sub CategoryPickedInTheBrowserIsAddedWithItsName()
-        Ui.Run(Sub()
-                   Dim form As AuctionMagic.MainForm = Fixtures.OpenEditor()
-                   Dim browser As AxSHDocVw.AxWebBrowser = BrowserOf(form)
-                   Shows(browser, "http://www.auction-tools.example/prog/aucm/portal/?version=edit1.80", "おまかせ君ポータル")
-                   CType(Ui.Get(form, "TabControl1"), TabControl).SelectedIndex = 1
-                   For Each name As String In {"コンピュータ", "パソコン", "ノートパソコン"}
-                       Assert.True(Ui.WaitFor(Function() CStr(browser.Document.body.innerText).Contains(name)))
-                       Dim link As Object = CType(browser.Document.getElementsByTagName("A"), IEnumerable).Cast(Of Object).First(Function(a) CStr(a.innerText) = name)
-                       link.click()
-                   Next
-                   Dim list As ListView = CType(Ui.Get(form, "CategoryList"), ListView)
-                   Assert.True(Ui.WaitFor(Function() list.Items.Count = 1))
-                   Assert.Equal(" コンピュータ > パソコン > ノートパソコン", list.Items(0).Text)
-                   Assert.Equal("2084005001", list.Items(0).SubItems(1).Text)
-                   Assert.Equal("http://list.auctions.yahoo.co.jp/jp/show/submit?category=2084005001&cc=jp", list.Items(0).Tag)
-                   form.Close()
-               End Sub)
-        Assert.Contains("コンピュータ > パソコン > ノートパソコン　　" & vbCrLf & vbCrLf & "このカテゴリをリストに追加しますか？", Ui.Messages)
-        Assert.Empty(Ui.Errors)
-    End Sub
-
-    <Fact>
-    Public Sub ListingWithoutPicturesIsListedAndSelling()
-        Ui.Run(Sub()
-                   Dim form As AuctionMagic.MainForm = OpenListing("ノートパソコン 本体のみ")
-                   ListAndSeeItSelling(form, "ノートパソコン 本体のみ")
                    form.Close()
                End Sub)
         Assert.Empty(Ui.Errors)
@@ -132,17 +85,4 @@ Public Class SiteListingTests
         Assert.Empty(Ui.Errors)
     End Sub
 
-    ' The site refuses a listing without a title in its preview; the editor reports it and stops.
-    <Fact>
-    Public Sub ListingWithoutATitleStopsAtTheSitesError()
-        Ui.Run(Sub()
-                   Dim form As AuctionMagic.MainForm = OpenListing("")
-                   Ui.Call(form, "Button7_Click", Nothing, EventArgs.Empty)
-                   Assert.True(Ui.WaitFor(Function() Ui.Messages.Contains("入力された出品データに不備があります。")))
-                   Assert.Contains("タイトルを入力してください。", CStr(BrowserOf(form).Document.body.innerText))
-                   Assert.Equal("エラーメッセージがあります", CType(Ui.Get(form, "StatusLabel"), Control).Text)
-                   form.Close()
-               End Sub)
-        Assert.Empty(Ui.Errors)
-    End Sub
 End Class
