@@ -443,6 +443,37 @@ Public Class EditorTests
         Assert.Empty(Ui.Errors)
     End Sub
 
+    ' Job 12: 閉じる ends the editor at once, without the question and without keeping the layout or the
+    ' category list. It ends the process, so the editor runs as a program of its own, driven by its keys.
+    <Fact>
+    Public Sub CloseMenuEndsAtOnce()
+        Fixtures.WriteSetting("seller", "secret", False)
+        Ui.Answers.Enqueue(DialogResult.Yes)
+        Ui.Run(Sub() Fixtures.OpenEditor().Close())
+        File.Delete(DataFile("AppSetting.xml"))
+        File.Delete(DataFile("category.dat"))
+        Dim editor As Process = Process.Start(New ProcessStartInfo("mono", "AuctionMagic.exe") With {.WorkingDirectory = Ui.Install, .UseShellExecute = False})
+        Try
+            Dim shown As Func(Of Boolean) = Function()
+                                                Dim search As Process = Process.Start(New ProcessStartInfo("xdotool", "search --onlyvisible --name .") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                                                search.StandardOutput.ReadToEnd()
+                                                search.WaitForExit()
+                                                Return search.ExitCode = 0
+                                            End Function
+            Assert.True(Ui.WaitFor(shown, 30000))
+            Threading.Thread.Sleep(2000)
+            For Each keys As String In {"mousemove 300 300", "key alt+f", "key q"}
+                Process.Start("xdotool", keys).WaitForExit()
+                Threading.Thread.Sleep(500)
+            Next
+            Assert.True(editor.WaitForExit(10000))
+            Assert.False(File.Exists(DataFile("AppSetting.xml")))
+            Assert.False(File.Exists(DataFile("category.dat")))
+        Finally
+            If Not editor.HasExited Then editor.Kill()
+        End Try
+    End Sub
+
     ' The text of the page the browser pane shows.
     Private Shared Function Shown(ByVal form As Object) As String
         Dim doc As Object = CType(Ui.Get(form, "AxWebBrowser1"), AxSHDocVw.AxWebBrowser).Document
