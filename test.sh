@@ -18,5 +18,6 @@ fi
 dotnet build AuctionMagic.slnx -nologo -v q
 
 cd tests/bin
-xvfb-run -a -s "-screen 0 1280x1024x24" env MONO_IOMAP=all MONO_MWF_SCALING=disable \
+# A home of their own, so that no Mono state of the user's (the file dialogs' last folder) reaches the tests.
+xvfb-run -a -s "-screen 0 1280x1024x24" env HOME="$(mktemp -d)" MONO_IOMAP=all MONO_MWF_SCALING=disable \
   mono xunit.console.exe Tests.dll -parallel none -noshadow -appdomains denied "$@"
