@@ -30,17 +30,20 @@ Public Class ManagerSiteTests
     ' Checks the rows of the given IDs and opens a dialog by its menu item; once shown, act starts it. Waits
     ' for the message that ends its run, closes it and gives its rows' status cells.
     Private Shared Function RunDialog(Of T As Form)(ByVal form As Object, ByVal list As ListView, ByVal menu As String, ByVal ids As String(), ByVal done As String, ByVal act As Action(Of T)) As String()
-        Dim statuses As String() = Nothing, before As Integer = Ui.Messages.Where(Function(m) m = done).Count()
+        Dim statuses As String() = Nothing, offRow As String() = Nothing, before As Integer = Ui.Messages.Where(Function(m) m = done).Count()
         For Each item As ListViewItem In list.Items
             item.Checked = ids.Contains(item.Text)
         Next
         Ui.OnShown(Of T)(Sub(d)
                              act(d)
                              Ui.WaitFor(Function() Ui.Messages.Where(Function(m) m = done).Count() > before, 60000)
-                             statuses = CType(Ui.Get(d, "ListView"), ListView).Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(i.SubItems.Count - 1).Text).ToArray()
+                             Dim rows As ListView = CType(Ui.Get(d, "ListView"), ListView)
+                             statuses = rows.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(i.SubItems.Count - 1).Text).ToArray()
+                             offRow = Ui.OffRow(rows)
                              d.Close()
                          End Sub)
         Ui.Click(form, menu)
+        Assert.Empty(offRow)
         Return statuses
     End Function
 
@@ -134,7 +137,7 @@ Public Class ManagerSiteTests
 
     <Fact>
     Public Sub EditAddsToTheDescriptionAndSetsThePaidOption()
-        Using site As New Site(Auctions(1, 1, "description=元の説明"))
+        Using site As New Site(Auctions(2, 1, "") & Auctions(1, 1, "description=元の説明"))
             Ui.Run(Sub()
                        Dim form As AuctionMagicManager.MainForm = Fixtures.OpenManager()
                        Dim list As ListView = Fetch(form, "MenuItem_getSellingList", "ListView4")
@@ -157,7 +160,7 @@ Public Class ManagerSiteTests
     ' The new amount is taken when it is at least 10 yen above the current one, else the site refuses it.
     <Fact>
     Public Sub FeatureSetsTheAmountOrIsRefusedBelowTheCurrentOnePlusTen()
-        Using site As New Site(Auctions(1, 1, "") & Auctions(2, 1, "featured=95"))
+        Using site As New Site(Auctions(3, 1, "") & Auctions(1, 1, "") & Auctions(2, 1, "featured=95"))
             Ui.Run(Sub()
                        Dim form As AuctionMagicManager.MainForm = Fixtures.OpenManager()
                        Dim list As ListView = Fetch(form, "MenuItem_getSellingList", "ListView4")

@@ -95,17 +95,22 @@ Public Class ManagerTests
                        SignIn(form)
                        Show(form, "本")
                        Ui.Click(form, "MenuItem33")
-                       Dim done As String() = Nothing
+                       Dim done As String() = Nothing, offRow As String() = Nothing
                        Ui.OnShown(Of SubmitAuction)(Sub(d)
                                                         ' The reserved start belongs to the licensed edition.
                                                         Assert.False(CType(Ui.Get(d, "GroupBox2"), Control).Enabled)
+                                                        ' The second listing is moved up to go first.
+                                                        CType(Ui.Get(d, "ListView"), ListView).Items(1).Selected = True
+                                                        Ui.Click(d, "MenuItem4")
                                                         Ui.Click(d, "Start")
                                                         Ui.WaitFor(Function() Ui.Messages.Contains("一括出品処理が完了しました。"), 60000)
                                                         done = Statuses(d, 7)
+                                                        offRow = Ui.OffRow(CType(Ui.Get(d, "ListView"), ListView))
                                                         d.Close()
                                                     End Sub)
                        Ui.Click(form, "MenuItem15")
                        Assert.Equal(New String() {"成功", "成功"}, done)
+                       Assert.Empty(offRow)
 
                        ' With the final check the run waits on each preview until it is told to go on.
                        Ui.OnShown(Of SubmitAuction)(Sub(d)
@@ -416,7 +421,7 @@ Public Class ManagerTests
 
     <Fact>
     Public Sub ReListingOverridesPricesAndQuantityOfTheSelectedRows()
-        Dim cells As String()() = Nothing
+        Dim cells As String()() = Nothing, offRow As String() = Nothing
         Ui.Run(Sub()
                    Dim form As MainForm = Fixtures.OpenManager()
                    Dim lv As ListView = CType(Ui.Get(form, "ListView2"), ListView)
@@ -441,14 +446,18 @@ Public Class ManagerTests
                                                       CType(Ui.Get(d, "textboxQuantity"), TextBox).Text = "12"
                                                       Ui.Click(d, "Button1")
                                                       Ui.Click(d, "Button2")
+                                                      ' The second row is moved up to go first.
+                                                      Ui.Click(d, "MenuItem4")
                                                       cells = rows.Items.Cast(Of ListViewItem).Select(Function(i) New String() {i.SubItems(8).Text, i.SubItems(9).Text, i.SubItems(11).Text}).ToArray()
+                                                      offRow = Ui.OffRow(rows)
                                                       d.Close()
                                                   End Sub)
                    Ui.Click(form, "MenuItem16")
                    form.Close()
                End Sub)
-        Assert.Equal(New String() {"1,200 円", "即決なし", "3"}, cells(0))
-        Assert.Equal(New String() {"1,500 円", "変更なし", "変更なし"}, cells(1))
+        Assert.Equal(New String() {"1,500 円", "変更なし", "変更なし"}, cells(0))
+        Assert.Equal(New String() {"1,200 円", "即決なし", "3"}, cells(1))
+        Assert.Empty(offRow)
         Assert.Empty(Ui.Errors)
     End Sub
 

@@ -65,6 +65,11 @@ Public Module Ui
         End SyncLock
     End Sub
 
+    ''' <summary>The first cells of the rows that have a cell laid out off their own row.</summary>
+    Public Function OffRow(ByVal list As ListView) As String()
+        Return list.Items.Cast(Of ListViewItem).Where(Function(i) i.SubItems.Cast(Of ListViewItem.ListViewSubItem).Any(Function(c) c.Bounds.Y <> i.Bounds.Y)).Select(Function(i) i.Text).ToArray()
+    End Function
+
     ''' <summary>Forgets the messages, answers, errors and hooks of the test before.</summary>
     Public Sub Reset()
         Messages.Clear()

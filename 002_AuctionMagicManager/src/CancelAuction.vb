@@ -38,7 +38,7 @@ Public Class CancelAuction
 
         'リストアイテムをコピー
         For Each lvi As ListViewItem In ParentListView.CheckedItems
-            Dim newlvi As ListViewItem = CType(lvi.Clone, ListViewItem)
+            Dim newlvi As ListViewItem = ListRow.Copy(lvi)
             ' Appends an empty cell for the status column, which is written at SubItems(9).
             newlvi.SubItems.Add("")
             ListView.Items.Add(newlvi)

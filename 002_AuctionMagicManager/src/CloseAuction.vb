@@ -35,7 +35,7 @@ Public Class CloseAuction
         Dim it As System.Windows.Forms.ListViewItem
         Dim clone As System.Windows.Forms.ListViewItem
         For Each it In ParentListView.CheckedItems
-            clone = it.Clone
+            clone = ListRow.Copy(it)
             ' Adds the status cell. Status is read and written at SubItems(9), so the parent rows
             ' must carry nine cells.
             clone.SubItems.Add("")

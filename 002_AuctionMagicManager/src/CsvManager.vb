@@ -391,6 +391,22 @@ Public Class StringControl
         Return src
     End Function
 End Class
+Public Class ListRow
+    ' A copy of a list row whose cells are its own. Under Mono a Clone's cells keep the layout of the
+    ' row they came from, so they are drawn where that row stands in its own list.
+    Public Shared Function Copy(ByVal source As ListViewItem) As ListViewItem
+        Dim row As New ListViewItem(source.Text)
+        row.ForeColor = source.ForeColor
+        row.BackColor = source.BackColor
+        row.UseItemStyleForSubItems = source.UseItemStyleForSubItems
+        For i As Integer = 1 To source.SubItems.Count - 1
+            row.SubItems.Add(source.SubItems(i).Text, source.SubItems(i).ForeColor, source.SubItems(i).BackColor, source.SubItems(i).Font)
+        Next
+        row.Tag = source.Tag
+        row.Checked = source.Checked
+        Return row
+    End Function
+End Class
 <System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.AutoDispatch)> _
 Public Class BrowserWrapper
     Inherits System.Windows.Forms.Control

@@ -32,7 +32,7 @@ Public Class FeatureAuction
 
         Dim lvi1, lvi2 As ListViewItem
         For Each lvi1 In ParentListView.CheckedItems
-            lvi2 = CType(lvi1.Clone(), ListViewItem)
+            lvi2 = ListRow.Copy(lvi1)
             ' The two added cells become the amount (index 9) and status (index 10) columns that
             ' the rest of the form reads and writes.
             lvi2.SubItems.Add("")

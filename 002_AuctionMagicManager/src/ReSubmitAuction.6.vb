@@ -120,7 +120,7 @@ Partial Public Class ReSubmitAuction
         ' Example: the row at index 3 is removed and its copy is inserted at 2, ahead of the
         ' former row 2. Selecting the copy keeps the selection on the moved row.
         Dim place As Integer = ListView.SelectedItems.Item(0).Index - 1
-        Dim lvi As ListViewItem = ListView.SelectedItems.Item(0).Clone()
+        Dim lvi As ListViewItem = ListRow.Copy(ListView.SelectedItems.Item(0))
         ListView.SelectedItems.Item(0).Remove()
         ListView.Items.Insert(place, lvi).Selected = True
     End Sub
@@ -140,7 +140,7 @@ Partial Public Class ReSubmitAuction
         ' Example: the row at index 2 of 5 is removed, so the former row 3 shifts to 2. Inserting
         ' at 3 puts the moved row just after it.
         Dim place As Integer = ListView.SelectedItems.Item(0).Index + 1
-        Dim lvi As ListViewItem = ListView.SelectedItems.Item(0).Clone()
+        Dim lvi As ListViewItem = ListRow.Copy(ListView.SelectedItems.Item(0))
         ListView.SelectedItems.Item(0).Remove()
         ListView.Items.Insert(place, lvi).Selected = True
     End Sub

@@ -72,9 +72,9 @@ Partial Public Class ReSubmitAuction
 
 
         For Each item2 As ListViewItem In ParentListView.CheckedItems
-            ' Each item is cloned because an item already in the parent list cannot be added to
-            ' this list. The clones leave the parent's items untouched.
-            Dim item1 As ListViewItem = item2.Clone()
+            ' Each item is copied because an item already in the parent list cannot be added to
+            ' this list. The copies leave the parent's items untouched.
+            Dim item1 As ListViewItem = ListRow.Copy(item2)
             ' Four "unchanged" cells and one empty cell are appended after the copied cells, in
             ' column order.
             item1.SubItems.Add("変更なし")

@@ -629,7 +629,7 @@ Partial Public Class SubmitAuction
                 Dim nextIndex As Integer = ListView.SelectedItems(0).Index - 1
 
                 'http://www.atmarkit.co.jp/fdotnet/dotnettips/050listviewsort/listviewsort.html
-                Dim clone As ListViewItem = CType(ListView.SelectedItems(0).Clone, ListViewItem)
+                Dim clone As ListViewItem = ListRow.Copy(ListView.SelectedItems(0))
 
                 ListView.SelectedItems(0).Remove()
                 ' Inserting at index - 1 after the removal moves the item up one place. For
@@ -647,7 +647,7 @@ Partial Public Class SubmitAuction
         If ListView.SelectedItems.Count = 1 Then
             If ListView.SelectedItems(0).Index <> ListView.Items.Count - 1 Then
                 Dim nextIndex As Integer = ListView.SelectedItems(0).Index + 1
-                Dim clone As ListViewItem = CType(ListView.SelectedItems(0).Clone, ListViewItem)
+                Dim clone As ListViewItem = ListRow.Copy(ListView.SelectedItems(0))
 
                 ListView.SelectedItems(0).Remove()
                 ' After the removal, index + 1 lands the item after its former neighbour. For

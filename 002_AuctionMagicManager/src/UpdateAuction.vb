@@ -50,7 +50,7 @@ Partial Public Class UpdateAuction
         Dim Item As ListViewItem
         Dim SourceItem As ListViewItem
         For Each SourceItem In Me.ParentListView.CheckedItems
-            Item = CType(SourceItem.Clone(), ListViewItem)
+            Item = ListRow.Copy(SourceItem)
             ' This assumes each source row has nine subitems, so the added one lands at index 9,
             ' the status column written through SubItems(9).
             Item.SubItems.Add("")
