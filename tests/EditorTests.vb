@@ -401,7 +401,7 @@ Public Class EditorTests
                    Assert.Equal({"bag`-001.amx", "bag`-002.amx", "bag`.amx", "baga.amx", "bagb.amx"}, saved)
                    Assert.Contains("<Title>bagb</Title>", File.ReadAllText(DataFile("box1/bagb.amx")))
                    Ui.Click(form, "Button10")
-                   Assert.True(Ui.WaitFor(Function() EndStarted("AuctionMagicManager.exe") = 1))
+                   Assert.Equal(1, Ui.EndStarted("AuctionMagicManager.exe"))
                    form.Close()
                End Sub)
         Assert.Empty(Ui.Errors)
@@ -415,7 +415,7 @@ Public Class EditorTests
                    Ui.Click(form, "MenuItem13")
                    Assert.Equal("おまかせ君エディター1.80" & vbCrLf & vbCrLf & "Copyright 2007-2008 Seltavan All Rights Reserved." & vbTab, Ui.Messages.Last)
                    Ui.Click(form, "MenuItem39")
-                   Assert.True(Ui.WaitFor(Function() EndStarted("Regist.exe") = 1))
+                   Assert.Equal(1, Ui.EndStarted("Regist.exe"))
                    form.Close()
                End Sub)
         Assert.Empty(Ui.Errors)
@@ -533,22 +533,5 @@ Public Class EditorTests
             bmp.Save(file, If(name.EndsWith(".gif"), ImageFormat.Gif, ImageFormat.Jpeg))
         End Using
         Return file
-    End Function
-
-    ' The processes started from the test folder with the given program, ended once seen.
-    Private Shared Function EndStarted(ByVal exe As String) As Integer
-        Dim count As Integer = 0
-        For Each dir As String In Directory.GetDirectories("/proc")
-            Dim cmd As String = ""
-            Try
-                cmd = File.ReadAllText(Path.Combine(dir, "cmdline"))
-            Catch
-            End Try
-            If cmd.Contains(Ui.Install) AndAlso cmd.Contains(exe) Then
-                Process.GetProcessById(CInt(Path.GetFileName(dir))).Kill()
-                count += 1
-            End If
-        Next
-        Return count
     End Function
 End Class

@@ -35,27 +35,6 @@ Public Class ManagerTests
         CType(Ui.Get(form, "TreeView1"), TreeView).SelectedNode = Node(form, text)
     End Sub
 
-    ' Ends the programs started from the install folder with the given executable; True once one was seen.
-    Private Shared Function EndStarted(ByVal exe As String) As Boolean
-        Dim seen As Boolean = False
-        Dim limit As DateTime = DateTime.Now.AddSeconds(30)
-        Do Until seen OrElse DateTime.Now > limit
-            For Each dir As String In Directory.GetDirectories("/proc")
-                Dim cmd As String = ""
-                Try
-                    cmd = File.ReadAllText(Path.Combine(dir, "cmdline"))
-                Catch
-                End Try
-                If cmd.Contains(Ui.Install) AndAlso (cmd.Contains("/" & exe) OrElse cmd.Contains("\" & exe)) Then
-                    Process.GetProcessById(CInt(Path.GetFileName(dir))).Kill()
-                    seen = True
-                End If
-            Next
-            Threading.Thread.Sleep(200)
-        Loop
-        Return seen
-    End Function
-
     ' Clicks the OK button of the message box that another program shows on this display until it ends.
     Private Shared Function ClickOkUntilEnded(ByVal program As Process) As Boolean
         For i As Integer = 1 To 150
@@ -142,7 +121,7 @@ Public Class ManagerTests
         Dim manager As Process = Process.Start(New ProcessStartInfo("mono", "AuctionMagicManager.exe") With {.WorkingDirectory = Ui.Install, .UseShellExecute = False})
         Try
             Assert.True(ClickOkUntilEnded(manager))
-            Assert.True(EndStarted("AuctionMagic.exe"))
+            Assert.True(Ui.EndStarted("AuctionMagic.exe") > 0)
         Finally
             If Not manager.HasExited Then manager.Kill()
         End Try
@@ -293,8 +272,8 @@ Public Class ManagerTests
                        form.Close()
                    End Sub)
         Finally
-            Assert.True(EndStarted("AuctionMagic.exe"))
-            Assert.True(EndStarted("Regist.exe"))
+            Assert.True(Ui.EndStarted("AuctionMagic.exe") > 0)
+            Assert.True(Ui.EndStarted("Regist.exe") > 0)
         End Try
         Assert.Empty(Ui.Errors)
     End Sub

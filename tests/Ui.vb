@@ -81,6 +81,29 @@ Public Module Ui
         End SyncLock
     End Sub
 
+    ''' <summary>Ends the programs started from the install folder with the given executable, waiting up to 30 s
+    ''' for one to be seen; gives how many were ended.</summary>
+    Public Function EndStarted(ByVal exe As String) As Integer
+        Dim count As Integer = 0
+        Dim limit As DateTime = DateTime.Now.AddSeconds(30)
+        Do
+            For Each dir As String In Directory.GetDirectories("/proc")
+                Dim cmd As String = ""
+                Try
+                    cmd = File.ReadAllText(Path.Combine(dir, "cmdline"))
+                Catch
+                End Try
+                If cmd.Contains(Install) AndAlso (cmd.Contains("/" & exe) OrElse cmd.Contains("\" & exe)) Then
+                    Process.GetProcessById(CInt(Path.GetFileName(dir))).Kill()
+                    count += 1
+                End If
+            Next
+            If count > 0 Then Return count
+            Thread.Sleep(200)
+        Loop While DateTime.Now < limit
+        Return count
+    End Function
+
     ''' <summary>Empties the install folder's Data folder and removes the licence file.</summary>
     Public Sub FreshData()
         Dim data As String = Path.Combine(Install, "Data")
