@@ -52,9 +52,10 @@ Public Class CustomWebBrowser
 
             Dim lRet As Int16
 
-            ' Each button is tested on its own, so one activation can raise several clicks.
+            ' Each button is tested on its own, so one activation can raise several clicks. Only the
+            ' high bit (held down now) counts, not the bit of a press since the previous call.
             lRet = GetAsyncKeyState(VirtualKeyCodes.VK_LBUTTON)
-            If lRet <> 0 Then
+            If lRet < 0 Then
                 ' Coordinates are screen positions from MousePosition, not client positions.
                 OnMouseClick( _
                          New System.Windows.Forms.MouseEventArgs( _
@@ -62,28 +63,28 @@ Public Class CustomWebBrowser
             End If
 
             lRet = GetAsyncKeyState(VirtualKeyCodes.VK_RBUTTON)
-            If lRet <> 0 Then
+            If lRet < 0 Then
                 OnMouseClick( _
                          New System.Windows.Forms.MouseEventArgs( _
                           System.Windows.Forms.MouseButtons.Right, 1, Xpos, Ypos, 0))
             End If
 
             lRet = GetAsyncKeyState(VirtualKeyCodes.VK_MBUTTON)
-            If lRet <> 0 Then
+            If lRet < 0 Then
                 OnMouseClick( _
                          New System.Windows.Forms.MouseEventArgs( _
                           System.Windows.Forms.MouseButtons.Middle, 1, Xpos, Ypos, 0))
             End If
 
             lRet = GetAsyncKeyState(VirtualKeyCodes.VK_XBUTTON1)
-            If lRet <> 0 Then
+            If lRet < 0 Then
                 OnMouseClick( _
                          New System.Windows.Forms.MouseEventArgs( _
                           System.Windows.Forms.MouseButtons.XButton1, 1, Xpos, Ypos, 0))
             End If
 
             lRet = GetAsyncKeyState(VirtualKeyCodes.VK_XBUTTON2)
-            If lRet <> 0 Then
+            If lRet < 0 Then
                 OnMouseClick( _
                          New System.Windows.Forms.MouseEventArgs( _
                           System.Windows.Forms.MouseButtons.XButton2, 1, Xpos, Ypos, 0))
