@@ -47,6 +47,18 @@ Public Class EditorTests
                    Assert.True(Ui.WaitFor(Function() passes = 2))
                    Assert.Equal(2, Ui.Messages.Count)
                    Assert.Equal(1, list7.SelectedIndex)
+                   ' A setting.xml that can't be read is shown as an error, and closing keeps it and the window.
+                   Dim broken As String = File.ReadAllText(DataFile("setting.xml")).Substring(0, 200)
+                   File.WriteAllText(DataFile("setting.xml"), broken)
+                   Ui.OnShown(Of AuctionMagic.SettingForm)(Sub(f)
+                                                               f.Close()
+                                                               passes += 1
+                                                           End Sub)
+                   Ui.Click(form, "MenuItem22")
+                   Assert.True(Ui.WaitFor(Function() passes = 3))
+                   Assert.Contains("XML", Ui.Messages(2))
+                   Assert.Equal(broken, File.ReadAllText(DataFile("setting.xml")))
+                   Assert.Equal("alice", Ui.Get(form, "UserID"))
                    form.Close()
                End Sub)
         Assert.Empty(Ui.Errors)
@@ -242,6 +254,15 @@ Public Class EditorTests
                        Ui.Answers.Enqueue(DialogResult.Yes)
                        Ui.Click(form, "CateAllDel")
                        Assert.Equal(0, File.ReadAllLines(DataFile("category.dat"), SJIS).Length)
+                       ' A leaf whose address, or whose form post, ends with the category is picked too.
+                       Dim browser As AxSHDocVw.AxWebBrowser = Ctl(Of AxSHDocVw.AxWebBrowser)(form, "AxWebBrowser1")
+                       Ui.Answers.Enqueue(DialogResult.Yes)
+                       browser.Navigate("http://list.auctions.yahoo.co.jp/jp/show/submit?category=2084005001")
+                       Assert.True(Ui.WaitFor(Function() list.Items.Count = 1))
+                       Ui.Answers.Enqueue(DialogResult.Yes)
+                       browser.Navigate("http://list.auctions.yahoo.co.jp/jp/show/submit", Nothing, Nothing, Encoding.ASCII.GetBytes("cc=jp&category=2084005002"), Nothing)
+                       Assert.True(Ui.WaitFor(Function() list.Items.Count = 2))
+                       Assert.Equal("2084005002", Ctl(Of TextBox)(form, "AucCategory").Text)
                        form.Close()
                    End Sub)
         End Using
@@ -293,7 +314,12 @@ Public Class EditorTests
                    Ctl(Of TextBox)(form, "StartPrice").Text = "900"
                    tabs.SelectedIndex = 4
                    Assert.Equal({"即決価格は開始価格よりも大きい値を指定してください。", "2"}, {Ui.Messages.Last, tabs.SelectedIndex.ToString})
+                   Ctl(Of TextBox)(form, "HopePrice").Text = "1000円"
+                   tabs.SelectedIndex = 4
+                   Assert.Equal({"即決価格、開始価格には数字を入力してください。", "2"}, {Ui.Messages.Last, tabs.SelectedIndex.ToString})
+                   Assert.False(CBool(Ui.Call(form, "Check")))
                    Ctl(Of TextBox)(form, "HopePrice").Text = ""
+                   Assert.True(CBool(Ui.Call(form, "Check")))
                    tabs.SelectedIndex = 4
                    Assert.Equal(4, tabs.SelectedIndex)
                    Assert.True(Ctl(Of Control)(form, "WarningMessage").Visible)
@@ -400,6 +426,17 @@ Public Class EditorTests
                    Dim saved As IEnumerable(Of String) = Directory.GetFiles(DataFile("box1")).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f, StringComparer.Ordinal)
                    Assert.Equal({"bag`-001.amx", "bag`-002.amx", "bag`.amx", "baga.amx", "bagb.amx"}, saved)
                    Assert.Contains("<Title>bagb</Title>", File.ReadAllText(DataFile("box1/bagb.amx")))
+                   ' A title with pattern characters is numbered too, and each listing keeps its own file.
+                   Ctl(Of TextBox)(form, "AucTitle").Text = "[#1]"
+                   For i As Integer = 1 To 3
+                       Ui.Click(form, "Button3")
+                   Next
+                   Assert.Equal(3, Directory.GetFiles(DataFile("box1"), "[#1]*").Length)
+                   ' The folder chosen is gone when step 5 is opened again: the last one left is chosen.
+                   Ctl(Of TabControl)(form, "TabControl1").SelectedIndex = 0
+                   Directory.Delete(DataFile("box1"), True)
+                   Ctl(Of TabControl)(form, "TabControl1").SelectedIndex = 4
+                   Assert.Equal(Ctl(Of ComboBox)(form, "SaveCategory").Items.Count - 1, Ctl(Of ComboBox)(form, "SaveCategory").SelectedIndex)
                    Ui.Click(form, "Button10")
                    Assert.Equal(1, Ui.EndStarted("AuctionMagicManager.exe"))
                    form.Close()

@@ -82,11 +82,10 @@ Partial Public Class MainForm
                     UrlStr = Encoding.ASCII.GetString(e.postData)
                     If UrlStr.IndexOf("category=") <> -1 Then
                         ' Nine is the length of "category=", so the cut starts at the value.
-                        ' For the post body "a=1&category=2084&b=2" the value is "2084". The
-                        ' next line needs an "&" after the value; with none, IndexOf returns
-                        ' -1 and Substring throws.
+                        ' For the post body "a=1&category=2084&b=2" the value is "2084"; when
+                        ' no "&" follows, the value runs to the end of the body.
                         Selection = UrlStr.Substring(UrlStr.IndexOf("category=") + 9)
-                        Selection = Selection.Substring(0, Selection.IndexOf("&"))
+                        If Selection.IndexOf("&") <> -1 Then Selection = Selection.Substring(0, Selection.IndexOf("&"))
                         CodeBuf = Selection
                         ' Rebuilds the form post as a query URL, so UrlBuf has the same shape
                         ' that the GET branch below stores directly.
@@ -102,7 +101,7 @@ Partial Public Class MainForm
             ElseIf e.uRL Like "http://list*.auctions.yahoo.co.jp/jp/show/submit?category=*" Then
                 If e.uRL.IndexOf("category=") <> -1 Then
                     Selection = e.uRL.Substring(e.uRL.IndexOf("category=") + 9)
-                    Selection = Selection.Substring(0, Selection.IndexOf("&"))
+                    If Selection.IndexOf("&") <> -1 Then Selection = Selection.Substring(0, Selection.IndexOf("&"))
                     CodeBuf = Selection
                     UrlBuf = e.uRL
                     AxWebBrowser2.Navigate("http://www.category-api.example/api/getCategory/index.php?cid=" + Selection)

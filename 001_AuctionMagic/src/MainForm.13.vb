@@ -152,7 +152,7 @@ Partial Public Class MainForm
 			savecnt += 1
 		End If
 		For Each th In System.IO.Directory.GetFiles(Me.Directory & "\Data\" & SaveCategory.SelectedItem.ToString)
-			If th.Replace("/", "\") Like defaultfile.Replace("/", "\") & "-###" & ".amx" Then
+			If th.Replace("/", "\") Like System.Text.RegularExpressions.Regex.Replace(defaultfile.Replace("/", "\"), "[[?*#]", "[$0]") & "-###" & ".amx" Then
 				savecnt += 1
 			End If
 		Next

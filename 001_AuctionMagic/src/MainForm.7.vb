@@ -640,13 +640,13 @@ Partial Public Class MainForm
                 DummyChk.Visible = False
             End If
             ' The selection is restored by position, not by folder name, after the list is
-            ' rebuilt.
+            ' rebuilt; a position past its end falls back to the last folder.
             Dim i As Integer = SaveCategory.SelectedIndex
             If i < 0 Then
                 i = 0
             End If
             Me.LoadSaveCategory()
-            SaveCategory.SelectedIndex = i
+            SaveCategory.SelectedIndex = Math.Min(i, SaveCategory.Items.Count - 1)
         End If
 
     End Sub

@@ -14,9 +14,10 @@ Partial Public Class MainForm
     ''' <summary>
     ''' Runs the checks in a fixed order and stops at the first failure: it shows a message,
     ''' switches to the tab holding the field and focuses it where there is one. Tab 0 holds text
-    ''' and images, tab 1 the category, tab 2 prices, condition, payment and region.
+    ''' and images, tab 1 the category, tab 2 prices, condition, payment and region. Gives True
+    ''' when every check passes.
     ''' </summary>
-    Function Check()
+    Function Check() As Boolean
 
         SubmitButton.Visible = False
 
@@ -131,9 +132,10 @@ Partial Public Class MainForm
                 End If
             End If
         Catch
-            ' Non-numeric text throws during conversion. This shows the message and then continues
-            ' to the remaining checks without exiting.
+            ' Non-numeric text throws during conversion, which fails the check like the others.
             MessageBox.Show("即決価格、開始価格には数字を入力してください。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            TabControl1.SelectedIndex = 2
+            Exit Function
         End Try
 
         ' 商品の状態でその他の場合の備考
@@ -184,6 +186,7 @@ Partial Public Class MainForm
             Exit Function
         End If
 
+        Return True
     End Function
 #End Region
 

@@ -15,6 +15,8 @@ Partial Public Class SettingForm
     Dim frm As MainForm
     
     Dim ComboboxPos(3) As Integer
+    ' Set when setting.xml could not be read, so that closing writes nothing back.
+    Dim LoadFailed As Boolean
 
     Private Sub SettingForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
@@ -26,10 +28,12 @@ Partial Public Class SettingForm
             ComboboxPos(2) = frm.shiplist9.SelectedIndex
             ComboboxPos(3) = frm.shiplist10.SelectedIndex
             ' Loading happens after the list positions are captured. A load failure skips setForm,
-            ' and the error is shown.
+            ' and the error is shown; the blank controls then reach neither the main window nor
+            ' the file.
             sd = LoadXML(Application.StartupPath & "/Data/setting.xml")
             setForm()
         Catch ex As Exception
+            LoadFailed = True
             MessageBox.Show(ex.ToString)
         End Try
     End Sub
@@ -127,6 +131,8 @@ Partial Public Class SettingForm
             e.Cancel = True
             Return
         End If
+
+        If LoadFailed Then Return
 
         ' The main window is updated first, then sd, then the file. If reloadForm throws, sd and
         ' the file are not updated. The error is shown, but the form still closes.
