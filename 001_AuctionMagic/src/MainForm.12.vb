@@ -223,7 +223,7 @@ Partial Public Class MainForm
     Public Function LoadSettingXML(ByVal FilePath As String)
 
         If File.Exists(FilePath) Then
-            Dim FileStatus As New FileStream(FilePath, FileMode.Open)
+            Dim FileStatus As New FileStream(FilePath, FileMode.Open, FileAccess.Read)
             Dim Reader As New XmlSerializer(GetType(SettingData))
             Dim Setting As New SettingData
             Try

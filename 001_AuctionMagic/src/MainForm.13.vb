@@ -110,7 +110,8 @@ Partial Public Class MainForm
 			Else
 				MessageBox.Show("指定された分類フォルダは既に存在します。", "エラー")
 			End If
-		Catch
+		Catch ex As Exception
+			MessageBox.Show(ex.Message, "エラー")
 			Exit Sub
 		End Try
 	End Sub
@@ -242,7 +243,7 @@ Partial Public Class MainForm
 	End Sub
 
 	Private Sub PictureAllDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureAllDel.Click
-		If PictureList.SelectedItems.Count = 0 Then
+		If PictureList.Items.Count = 0 Then
 			Beep()
 			Return
 		End If

@@ -119,10 +119,14 @@ Partial Public Class MainForm
         Try
             If Me.PictureList.SelectedItems.Count <> 0 Then
                 ' Any failure to open or decode the file, including a missing path, goes to the
-                ' Catch and shows the full exception text.
-                fs = New FileStream(Me.PictureList.Items(Me.PictureList.SelectedItems(0).Index).SubItems(2).Text, FileMode.Open)
-                Me.PictureBox.Image = Image.FromStream(fs)
-                fs.Close()
+                ' Catch and shows the full exception text. The file is read only and closed on
+                ' every path; the picture shown is a copy that doesn't need the stream.
+                fs = New FileStream(Me.PictureList.Items(Me.PictureList.SelectedItems(0).Index).SubItems(2).Text, FileMode.Open, FileAccess.Read)
+                Try
+                    Me.PictureBox.Image = New Bitmap(Image.FromStream(fs))
+                Finally
+                    fs.Close()
+                End Try
             End If
         Catch ex
             MessageBox.Show(ex.ToString)
@@ -145,8 +149,9 @@ Partial Public Class MainForm
     '新しいブラウザを開こうとしたときの処理(http://auctions.yahoo.co.jp/からは、NewWindow2は呼ばれない)
     Private Sub AxWebBrowser1_NewWindow3(ByVal sender As Object, ByVal e As AxSHDocVw.DWebBrowserEvents2_NewWindow3Event) Handles AxWebBrowser1.NewWindow3
         ' Pages that raise only NewWindow3 are loaded into the same control by navigating to the
-        ' target URL.
+        ' target URL, and the separate window is cancelled.
         AxWebBrowser1.Navigate(e.bstrUrl)
+        e.cancel = True
     End Sub
 
     'おまかせくんトップへ戻る
@@ -315,7 +320,7 @@ Partial Public Class MainForm
     'ファイルから読み込み
     Public Function LoadSellingData(ByVal FilePath As String) As SellingData
         'ファイルストリームを作成
-        Dim fs As New FileStream(FilePath, FileMode.Open)
+        Dim fs As New FileStream(FilePath, FileMode.Open, FileAccess.Read)
         'XmlSerializerオブジェクトを作成
         Dim serializer As New XmlSerializer(GetType(SellingData))
         ' This instance is replaced by the deserialized one. If Deserialize throws, the exception

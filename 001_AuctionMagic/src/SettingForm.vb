@@ -395,7 +395,7 @@ Partial Public Class SettingForm
         Dim reSettingData As New SettingData
         If System.IO.File.Exists(FilePath) Then
             ' FileMode.Open throws if the file is removed after the Exists check.
-            Dim fs As New System.IO.FileStream(FilePath, System.IO.FileMode.Open)
+            Dim fs As New System.IO.FileStream(FilePath, System.IO.FileMode.Open, System.IO.FileAccess.Read)
 
             Dim xs As New XmlSerializer(GetType(SettingData))
             Try
