@@ -99,17 +99,23 @@ Public Class ManagerSiteTests
     End Sub
 
     ' The auction with bids ends won by its top bidder, the one without ends unsold; both leave the selling list.
+    ' A row taken off the dialog before the start stays open and in the list.
     <Fact>
     Public Sub EarlyEndMovesTheAuctionsToTheEndedLists()
-        Using New Site(Auctions(1, 1, "bids=2|bidder=b1") & Auctions(2, 1, ""))
+        Using New Site(Auctions(1, 1, "bids=2|bidder=b1") & Auctions(2, 1, "") & Auctions(3, 1, ""))
             Ui.Run(Sub()
                        Dim form As AuctionMagicManager.MainForm = Fixtures.OpenManager()
                        Dim list As ListView = Fetch(form, "MenuItem_getSellingList", "ListView4")
-                       Assert.Equal({"成功", "成功"}, RunDialog(Of AuctionMagicManager.CloseAuction)(form, list, "MenuItem10", {"x100000001", "x200000001"},
-                                    "一括早期終了処理が完了しました。", Sub(d) Ui.Click(d, "Start")))
+                       Assert.Equal({"成功", "成功"}, RunDialog(Of AuctionMagicManager.CloseAuction)(form, list, "MenuItem10", {"x100000001", "x200000001", "x300000001"},
+                                    "一括早期終了処理が完了しました。", Sub(d)
+                                                                 CType(Ui.Get(d, "ListView"), ListView).Items.Cast(Of ListViewItem).First(Function(i) i.Text = "x300000001").Selected = True
+                                                                 Ui.Click(d, "MenuItem1")
+                                                                 Ui.Click(d, "Start")
+                                                             End Sub))
+                       Assert.Equal("x300000001", list.Items.Cast(Of ListViewItem).Single().Text)
                        Assert.Equal("b1", Row(Fetch(form, "MenuItem_getReSubmitList1", "ListView2"), "x100000001")(4))
                        Assert.Equal("x200000001", Fetch(form, "MenuItem_getReSubmitList2", "ListView3").Items.Cast(Of ListViewItem).Single().Text)
-                       Assert.Empty(Fetch(form, "MenuItem_getSellingList", "ListView4").Items)
+                       Assert.Equal("x300000001", Fetch(form, "MenuItem_getSellingList", "ListView4").Items.Cast(Of ListViewItem).Single().Text)
                        form.Close()
                    End Sub)
         End Using
@@ -193,6 +199,8 @@ Public Class ManagerSiteTests
                            Assert.Equal({status}, RunDialog(Of AuctionMagicManager.ReSubmitAuction)(form, Fetch(form, "MenuItem_getReSubmitList2", "ListView3"), "MenuItem23",
                                         {"x300000001"}, "一括再出品処理が完了しました。", Sub(d) Ui.Click(d, "Start")))
                        Next
+                       ' The refused row stays in the list.
+                       Assert.Equal("x300000001", CType(Ui.Get(form, "ListView3"), ListView).Items.Cast(Of ListViewItem).Single().Text)
                        fresh = Row(Fetch(form, "MenuItem_getSellingList", "ListView4"), "x300000002")(1)
                        form.Close()
                    End Sub)

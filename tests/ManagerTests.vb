@@ -340,6 +340,8 @@ Public Class ManagerTests
                                                         d.Close()
                                                     End Sub)
                        Ui.Click(form, "MenuItem11")
+                       ' Only the cancelled auction leaves the selling list.
+                       Assert.Equal(New String() {"x100000001"}, Texts(CType(Ui.Get(form, "ListView4"), ListView), 0))
                        form.Close()
                    End Sub)
         End Using

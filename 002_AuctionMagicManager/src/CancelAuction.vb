@@ -150,10 +150,8 @@ Public Class CancelAuction
             Else
                 BrowserFlag = ""
                 Me.Cancel.Enabled = False
-                ' Index 0 is taken each pass because Remove shifts the collection.
-                While ParentListView.CheckedItems.Count <> 0
-                    ParentListView.CheckedItems(0).Remove()
-                End While
+                ' Only the checked rows whose auction was cancelled here leave the parent list.
+                ListRow.RemoveDone(ParentListView, ListView, 9)
                 MessageBox.Show("一括取り消し処理が完了しました。", "報告", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         End If

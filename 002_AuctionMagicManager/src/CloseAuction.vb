@@ -120,11 +120,8 @@ Public Class CloseAuction
             Else
                 BrowserFlag = ""
                 Cancel.Enabled = False
-                ' CheckedItems shrinks on each Remove, so index 0 is always the next checked row,
-                ' whatever its status here.
-                While ParentListView.CheckedItems.Count <> 0
-                    ParentListView.CheckedItems(0).Remove()
-                End While
+                ' Only the checked rows whose auction ended here leave the parent list.
+                ListRow.RemoveDone(ParentListView, ListView, 9)
                 MessageBox.Show("一括早期終了処理が完了しました。", "報告", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         End If

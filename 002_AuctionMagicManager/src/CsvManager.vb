@@ -406,6 +406,20 @@ Public Class ListRow
         row.Checked = source.Checked
         Return row
     End Function
+    ' Takes off the parent list each checked row whose copy in a dialog's rows is marked 成功 in the
+    ' status column. A row that failed, or was taken off the dialog before the start, stays.
+    Public Shared Sub RemoveDone(ByVal parent As ListView, ByVal rows As ListView, ByVal status As Integer)
+        For Each row As ListViewItem In rows.Items
+            If row.SubItems(status).Text = "成功" Then
+                For Each source As ListViewItem In parent.CheckedItems
+                    If source.Text = row.Text Then
+                        source.Remove()
+                        Exit For
+                    End If
+                Next
+            End If
+        Next
+    End Sub
 End Class
 <System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.AutoDispatch)> _
 Public Class BrowserWrapper

@@ -48,11 +48,8 @@ Partial Public Class ReSubmitAuction
             Me.Cancel.Enabled = False
             Me.FinalCheck.Enabled = False
             Me.goNextSubmit.Enabled = False
-            ' Always removing index 0 until none are checked avoids changing the CheckedItems
-            ' collection while enumerating it.
-            While (ParentListView.CheckedItems.Count <> 0)
-                ParentListView.CheckedItems.Item(0).Remove()
-            End While
+            ' Only the checked rows relisted here leave the parent list.
+            ListRow.RemoveDone(ParentListView, ListView, 12)
             MessageBox.Show("一括再出品処理が完了しました。", "報告", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
     End Sub
