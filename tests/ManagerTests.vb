@@ -104,6 +104,14 @@ Public Class ManagerTests
                                                     End Sub)
                        Ui.Click(form, "MenuItem15")
                        Assert.Equal(New String() {"成功", "強制ストップ"}, done)
+
+                       ' A listing file that can't be read is told of, and the dialog closes without a run.
+                       File.WriteAllText(Path.Combine(Data, "本", "壊れた.amx"), "<SellingData>")
+                       Show(form, "全てのオークション")
+                       Show(form, "本")
+                       Ui.Click(form, "MenuItem33")
+                       Ui.Click(form, "MenuItem15")
+                       Assert.Equal("データファイルの読み込み時にエラーが発生したため、1件の商品が取り込めませんでした。", Ui.Messages.Last())
                        form.Close()
                    End Sub)
             Dim pages As String() = {site.AuctionPage("x100000001"), site.AuctionPage("x100000002")}

@@ -86,16 +86,17 @@ Partial Public Class SubmitAuction
                 NumError += 1
             End Try
         Next
+        ' The form has no window yet while it is built, so it closes as soon as it is loaded.
         If ListView.Items.Count = 0 Then
             MessageBox.Show("データファイルの読み込み時にエラーが発生したため、全ての商品を取り込めませんでした。" & vbCrLf & _
                             "一括出品フォームを終了します。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            Me.Close()
+            AddHandler Me.Load, AddressOf Me.Close
         Else
             ' The form also closes when only some items failed, so it continues only if every
             ' checked item loaded.
             If NumError > 0 Then
                 MessageBox.Show("データファイルの読み込み時にエラーが発生したため、" & NumError.ToString & "件の商品が取り込めませんでした。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                Me.Close()
+                AddHandler Me.Load, AddressOf Me.Close
             End If
         End If
 
