@@ -275,8 +275,13 @@ Public Class ManagerTests
                        Ui.Click(form, "MenuItem47")
                        Ui.Click(form, "MenuItem45")
                        Directory.CreateDirectory(Path.Combine(Data, "取込"))
+                       ' The tree is reloaded on the window's own thread, whatever thread sees the converter end.
+                       Dim tree As TreeView = CType(Ui.Get(form, "TreeView1"), TreeView), offThread As Boolean = False
+                       Show(form, "全てのオークション")
+                       AddHandler tree.AfterSelect, Sub(s, e) offThread = offThread OrElse tree.InvokeRequired
                        Ui.Click(form, "MenuItem7")
                        Assert.True(Ui.WaitFor(Function() Node(form, "取込") IsNot Nothing))
+                       Assert.False(offThread)
                        form.Close()
                    End Sub)
         Finally

@@ -159,6 +159,8 @@ Partial Public Class MainForm
             Try
                 'Exitedイベントが発生するようにする
                 proc.EnableRaisingEvents = True
+                ' Exited is raised on the window's thread, where the folder tree may be reloaded.
+                proc.SynchronizingObject = Me
                 'イベントハンドラの追加
                 AddHandler proc.Exited, AddressOf CsvConverter_Exited
             Catch ex As Exception
