@@ -139,16 +139,19 @@ Partial Public Class UpdateAuction
                 Catch
                 End Try
                 If FinalCheck.Checked Then BrowerWrapper.ImageOn()
-                ' Only the last five form elements are searched for the button.
+                ' Only the last five form elements are searched for the button. A page without it,
+                ' such as an error page, marks the row and moves on.
                 For i As Integer = Me.AxWebBrowser1.Document.forms(0).elements.length - 5 To Me.AxWebBrowser1.Document.forms(0).elements.length - 1
                     Try
                         If Me.AxWebBrowser1.Document.forms(0).elements(i).value = "確認画面へ" Then
                             Me.AxWebBrowser1.Document.forms(0).elements(i).Click()
-                            Exit For
+                            Exit Sub
                         End If
                     Catch
                     End Try
                 Next
+                ListView.Items(CurrentItem).SubItems(9).Text = "入力エラー"
+                StartNextItem()
             Catch ex As Exception
                 ListView.Items(CurrentItem).SubItems(9).Text = "入力エラー"
                 StartNextItem()
@@ -166,11 +169,13 @@ Partial Public Class UpdateAuction
                     Try
                         If Me.AxWebBrowser1.Document.forms(0).elements(i).value.ToString.IndexOf("同意して更新する") <> -1 Then
                             Me.AxWebBrowser1.Document.forms(0).elements(i).Click()
-                            Exit For
+                            Exit Sub
                         End If
                     Catch
                     End Try
                 Next
+                ListView.Items(CurrentItem).SubItems(9).Text = "送信エラー"
+                StartNextItem()
             Catch ex As Exception
                 ListView.Items(CurrentItem).SubItems(9).Text = "送信エラー"
                 StartNextItem()
