@@ -213,7 +213,7 @@ Partial Public Class ReSubmitAuction
                                 ' date.
                                 Param += "&" & node.name & "=" & AucRepeat.SelectedIndex.ToString
                             Else
-                                Param += "&" & node.name & "=" & node.value
+                                Param += "&" & node.name & "=" & System.Web.HttpUtility.UrlEncode(node.value, System.Text.Encoding.GetEncoding("euc-jp"))
                             End If
                         End If
                     Catch ex As Exception

@@ -534,9 +534,8 @@ Partial Public Class SubmitAuction
 
                         Else
 
-                            ' Select values are added unescaped, so they must already be ASCII and
-                            ' free of "&" and "=".
-                            Param = Param & "&" & n.name & "=" & n.value
+                            ' Other select values are escaped as EUC-JP like the text fields.
+                            Param = Param & "&" & n.name & "=" & HttpUtility.UrlEncode(n.value, System.Text.Encoding.GetEncoding("euc-jp"))
                         End If
                     End If
                 Catch ex As Exception
