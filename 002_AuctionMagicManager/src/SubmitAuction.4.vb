@@ -388,9 +388,11 @@ Partial Public Class SubmitAuction
                                 End If
 
                                 ' The flag is part of the branch condition, so later salesmode
-                                ' buttons no longer match it and go to the final Else, which adds
-                                ' them only if checked on the page.
+                                ' buttons no longer match it and fall to the next branch, which
+                                ' adds nothing: the group's value is written once.
                                 flg4 = False
+
+                            ElseIf k.name = "salesmode" Then
 
                             ElseIf k.name = "boldSelected" Then '特別掲載-特別リスト
                                 If CurrentSellingData.boldSelected = True Then
