@@ -313,8 +313,8 @@ Partial Public Class ReSubmitAuction
             End If
 
             Try
-                ' The flag is set before Click so that the next page load, whatever it shows, is
-                ' recorded as success.
+                ' The flag is set before Click so that the next page load, the site's answer, is
+                ' recorded below.
                 BrowserFlag = "StartNextItem"
                 AxWebBrowser1.Document.getElementById("auc_preview_submit").Click()
             Catch ex As Exception
@@ -324,7 +324,12 @@ Partial Public Class ReSubmitAuction
 
             'StartNextItem ----------------------------------------------------------------------------------------------
         ElseIf BrowserFlag = "StartNextItem" Then
-            ListView.Items(CurrentItem).SubItems(12).Text = "成功"
+            ' An answer with the site's error box is a refusal, not a listing.
+            If Source.IndexOf("<DIV class=decErrorBox>") <> -1 Then
+                ListView.Items(CurrentItem).SubItems(12).Text = "入力値エラー"
+            Else
+                ListView.Items(CurrentItem).SubItems(12).Text = "成功"
+            End If
             StartNextItem()
         End If
     End Sub

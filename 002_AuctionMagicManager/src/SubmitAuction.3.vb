@@ -156,8 +156,8 @@ Partial Public Class SubmitAuction
                 '入力
                 Try
                     ' The flag must change before Click, because the page load it triggers fires
-                    ' DocumentComplete for the success step. If Click throws, the item is marked
-                    ' as a send error instead.
+                    ' DocumentComplete for the step that records the site's answer. If Click
+                    ' throws, the item is marked as a send error instead.
                     Me.BrowserFlag = "StartNextItem"
                     Me.AxWebBrowser1.Document.getElementById("auc_preview_submit").Click()
                 Catch ex As Exception
@@ -169,7 +169,12 @@ Partial Public Class SubmitAuction
             End If
 
         ElseIf Me.BrowserFlag = "StartNextItem" Then
-            Me.ListView.Items(CurrentItem).SubItems(7).Text = "成功"
+            ' An answer with the site's error box is a refusal, not a listing.
+            If Me.AxWebBrowser1.Document.body.innerHTML.IndexOf("<DIV class=decErrorBox>") <> -1 Then
+                Me.ListView.Items(CurrentItem).SubItems(7).Text = "入力値エラー"
+            Else
+                Me.ListView.Items(CurrentItem).SubItems(7).Text = "成功"
+            End If
             StartNextItem()
         End If
     End Sub
