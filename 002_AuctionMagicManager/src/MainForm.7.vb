@@ -169,16 +169,16 @@ Partial Public Class MainForm
                 StringControl.DeleteHead2(source, "<A href")
                 AuctionInfo(1) = StringControl.GetBetween2(source, """>", "</A>") '名前
                 AuctionInfo(2) = StringControl.GetBetween2(source, "<TD noWrap align=right><B>", "</B></TD>") '開始値段
-                ' The two centered cells skipped here come before the bid count cell.
+                ' The two centered cells skipped here come before the watch count cell.
                 StringControl.DeleteHead2(source, "<TD noWrap align=center>")
                 StringControl.DeleteHead2(source, "<TD noWrap align=center>")
-                ' The bid count is stored in slot 8 but is read before the buy-now price in slot
-                ' 3, because that is its position in the row.
+                ' The watch count (column ウォッチ) is stored in slot 8 but is read before the bid
+                ' count in slot 3, because that is its position in the row.
                 AuctionInfo(8) = StringControl.GetBetween2(source, "<TD noWrap align=center>", "</TD>") '入札数
                 If AuctionInfo(8).IndexOf(">") <> -1 Then
                     AuctionInfo(8) = StringControl.GetBetween(AuctionInfo(8), """>", "<")
                 End If
-                ' A dash in the bid cell is stored as "0", so the column keeps a number.
+                ' A dash in the watch cell is stored as "0", so the column keeps a number.
                 If AuctionInfo(8) = "‐" Then  '；元のコードが加工されていてかつ"  ‐ "という文字でマッチングすると（でもなぜか通った）入札数が消える
                     AuctionInfo(8) = "0"
                 End If
