@@ -240,6 +240,12 @@ Public Class ManagerTests
                    Assert.Equal("1件の商品を本当に削除しますか？", Ui.Messages.Last())
                    Assert.False(File.Exists(Path.Combine(Data, "本", "辞書.amx")))
                    Assert.Equal(New String() {"写真集"}, Texts(lv, 0))
+
+                   ' A listing file that can't be read is told of.
+                   File.WriteAllText(Path.Combine(Data, "本", "写真集.amx"), "<SellingData>")
+                   lv.Items(0).Selected = True
+                   Ui.Click(form, "MenuItem39")
+                   Assert.Equal("データファイルの読み込み時にエラーが発生しました。", Ui.Messages.Last())
                    form.Close()
                End Sub)
         Assert.Empty(Ui.Errors)

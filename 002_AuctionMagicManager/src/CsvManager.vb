@@ -71,9 +71,15 @@ Partial Public Class MainForm
     'オークション一覧のダブルクリック(データ一覧をブラウザで開く)
     Private Sub ListView1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView1.DoubleClick, MenuItem39.Click
         If ListView1.SelectedItems.Count = 1 Then
-            Dim buf As New StreamWriter(Directory & "\Data\" & "Buffer.html", False, Encoding.GetEncoding("Shift_JIS"))
-            buf.Write(MakeHtml(LoadSellingData(Directory & "\Data\" & ListView1.SelectedItems(0).SubItems(1).Text & "\" & ListView1.SelectedItems(0).SubItems(0).Text & ".amx")))
-            buf.Close()
+            ' A listing file that can't be read is told of, and the program goes on.
+            Try
+                Using buf As New StreamWriter(Directory & "\Data\" & "Buffer.html", False, Encoding.GetEncoding("Shift_JIS"))
+                    buf.Write(MakeHtml(LoadSellingData(Directory & "\Data\" & ListView1.SelectedItems(0).SubItems(1).Text & "\" & ListView1.SelectedItems(0).SubItems(0).Text & ".amx")))
+                End Using
+            Catch ex As Exception
+                MessageBox.Show("データファイルの読み込み時にエラーが発生しました。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End Try
             AxWebBrowser1.Navigate(Directory & "\Data\" & "Buffer.html")
         ElseIf ListView1.SelectedItems.Count > 1 Then
             MessageBox.Show("複数のオークションを同時に開くことはできません。", "", MessageBoxButtons.OK, MessageBoxIcon.Warning)
