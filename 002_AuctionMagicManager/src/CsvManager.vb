@@ -543,9 +543,9 @@ Public Class Comparer
                         s2 = Replace(s2, " 時間", "00")
                         s2 = Replace(s2, " 日", "0000")
                     End If
-                    Dim i1 As Integer = Integer.Parse(s1)
-                    Dim i2 As Integer = Integer.Parse(s2)
-                    Compare = i1 - i2
+                    Dim i1 As Long = Long.Parse(s1)
+                    Dim i2 As Long = Long.Parse(s2)
+                    Compare = i1.CompareTo(i2)
                 Catch ex As Exception
                     Compare = 0
                 End Try

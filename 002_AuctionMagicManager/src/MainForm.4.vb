@@ -338,7 +338,7 @@ Partial Public Class MainForm
         'MenuItem10
         '
         Me.MenuItem10.Index = 10
-        Me.MenuItem10.Shortcut = System.Windows.Forms.Shortcut.F4
+        Me.MenuItem10.Shortcut = System.Windows.Forms.Shortcut.F5
         Me.MenuItem10.Text = "選択したオークションを早期終了する"
         '
         'ListView3

@@ -232,7 +232,7 @@ Partial Public Class MainForm
             If Auction.PicturePath(2) <> "" Then
                 Document &= "<a href=""" & Auction.PicturePath(2) & """ target=""_blank""><img src=""" & Auction.PicturePath(2) & """ alt=""" & Auction.PictureComment(2) & """ class=""photo"" border=""1""></a>"
             End If
-            Document &= "</tr></td>" & vbNewLine
+            Document &= "</td></tr>" & vbNewLine
         End If
 
         ' With AutoBr the description is inserted unchanged. Otherwise each LF becomes CRLF.
