@@ -104,6 +104,14 @@ Public Class ManagerTests
                                                     End Sub)
                        Ui.Click(form, "MenuItem15")
                        Assert.Equal(New String() {"成功", "強制ストップ"}, done)
+
+                       ' A listing file that can't be read is told of, and the dialog closes without a run.
+                       File.WriteAllText(Path.Combine(Data, "本", "壊れた.amx"), "<SellingData>")
+                       Show(form, "全てのオークション")
+                       Show(form, "本")
+                       Ui.Click(form, "MenuItem33")
+                       Ui.Click(form, "MenuItem15")
+                       Assert.Equal("データファイルの読み込み時にエラーが発生したため、1件の商品が取り込めませんでした。", Ui.Messages.Last())
                        form.Close()
                    End Sub)
             Dim pages As String() = {site.AuctionPage("x100000001"), site.AuctionPage("x100000002")}
@@ -232,6 +240,12 @@ Public Class ManagerTests
                    Assert.Equal("1件の商品を本当に削除しますか？", Ui.Messages.Last())
                    Assert.False(File.Exists(Path.Combine(Data, "本", "辞書.amx")))
                    Assert.Equal(New String() {"写真集"}, Texts(lv, 0))
+
+                   ' A listing file that can't be read is told of.
+                   File.WriteAllText(Path.Combine(Data, "本", "写真集.amx"), "<SellingData>")
+                   lv.Items(0).Selected = True
+                   Ui.Click(form, "MenuItem39")
+                   Assert.Equal("データファイルの読み込み時にエラーが発生しました。", Ui.Messages.Last())
                    form.Close()
                End Sub)
         Assert.Empty(Ui.Errors)
@@ -267,8 +281,13 @@ Public Class ManagerTests
                        Ui.Click(form, "MenuItem47")
                        Ui.Click(form, "MenuItem45")
                        Directory.CreateDirectory(Path.Combine(Data, "取込"))
+                       ' The tree is reloaded on the window's own thread, whatever thread sees the converter end.
+                       Dim tree As TreeView = CType(Ui.Get(form, "TreeView1"), TreeView), offThread As Boolean = False
+                       Show(form, "全てのオークション")
+                       AddHandler tree.AfterSelect, Sub(s, e) offThread = offThread OrElse tree.InvokeRequired
                        Ui.Click(form, "MenuItem7")
                        Assert.True(Ui.WaitFor(Function() Node(form, "取込") IsNot Nothing))
+                       Assert.False(offThread)
                        form.Close()
                    End Sub)
         Finally
@@ -340,6 +359,8 @@ Public Class ManagerTests
                                                         d.Close()
                                                     End Sub)
                        Ui.Click(form, "MenuItem11")
+                       ' Only the cancelled auction leaves the selling list.
+                       Assert.Equal(New String() {"x100000001"}, Texts(CType(Ui.Get(form, "ListView4"), ListView), 0))
                        form.Close()
                    End Sub)
         End Using

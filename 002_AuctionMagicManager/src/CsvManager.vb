@@ -71,9 +71,15 @@ Partial Public Class MainForm
     'オークション一覧のダブルクリック(データ一覧をブラウザで開く)
     Private Sub ListView1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView1.DoubleClick, MenuItem39.Click
         If ListView1.SelectedItems.Count = 1 Then
-            Dim buf As New StreamWriter(Directory & "\Data\" & "Buffer.html", False, Encoding.GetEncoding("Shift_JIS"))
-            buf.Write(MakeHtml(LoadSellingData(Directory & "\Data\" & ListView1.SelectedItems(0).SubItems(1).Text & "\" & ListView1.SelectedItems(0).SubItems(0).Text & ".amx")))
-            buf.Close()
+            ' A listing file that can't be read is told of, and the program goes on.
+            Try
+                Using buf As New StreamWriter(Directory & "\Data\" & "Buffer.html", False, Encoding.GetEncoding("Shift_JIS"))
+                    buf.Write(MakeHtml(LoadSellingData(Directory & "\Data\" & ListView1.SelectedItems(0).SubItems(1).Text & "\" & ListView1.SelectedItems(0).SubItems(0).Text & ".amx")))
+                End Using
+            Catch ex As Exception
+                MessageBox.Show("データファイルの読み込み時にエラーが発生しました。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End Try
             AxWebBrowser1.Navigate(Directory & "\Data\" & "Buffer.html")
         ElseIf ListView1.SelectedItems.Count > 1 Then
             MessageBox.Show("複数のオークションを同時に開くことはできません。", "", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -159,6 +165,8 @@ Partial Public Class MainForm
             Try
                 'Exitedイベントが発生するようにする
                 proc.EnableRaisingEvents = True
+                ' Exited is raised on the window's thread, where the folder tree may be reloaded.
+                proc.SynchronizingObject = Me
                 'イベントハンドラの追加
                 AddHandler proc.Exited, AddressOf CsvConverter_Exited
             Catch ex As Exception
@@ -406,6 +414,20 @@ Public Class ListRow
         row.Checked = source.Checked
         Return row
     End Function
+    ' Takes off the parent list each checked row whose copy in a dialog's rows is marked 成功 in the
+    ' status column. A row that failed, or was taken off the dialog before the start, stays.
+    Public Shared Sub RemoveDone(ByVal parent As ListView, ByVal rows As ListView, ByVal status As Integer)
+        For Each row As ListViewItem In rows.Items
+            If row.SubItems(status).Text = "成功" Then
+                For Each source As ListViewItem In parent.CheckedItems
+                    If source.Text = row.Text Then
+                        source.Remove()
+                        Exit For
+                    End If
+                Next
+            End If
+        Next
+    End Sub
 End Class
 <System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.AutoDispatch)> _
 Public Class BrowserWrapper
@@ -521,9 +543,9 @@ Public Class Comparer
                         s2 = Replace(s2, " 時間", "00")
                         s2 = Replace(s2, " 日", "0000")
                     End If
-                    Dim i1 As Integer = Integer.Parse(s1)
-                    Dim i2 As Integer = Integer.Parse(s2)
-                    Compare = i1 - i2
+                    Dim i1 As Long = Long.Parse(s1)
+                    Dim i2 As Long = Long.Parse(s2)
+                    Compare = i1.CompareTo(i2)
                 Catch ex As Exception
                     Compare = 0
                 End Try

@@ -388,9 +388,11 @@ Partial Public Class SubmitAuction
                                 End If
 
                                 ' The flag is part of the branch condition, so later salesmode
-                                ' buttons no longer match it and go to the final Else, which adds
-                                ' them only if checked on the page.
+                                ' buttons no longer match it and fall to the next branch, which
+                                ' adds nothing: the group's value is written once.
                                 flg4 = False
+
+                            ElseIf k.name = "salesmode" Then
 
                             ElseIf k.name = "boldSelected" Then '特別掲載-特別リスト
                                 If CurrentSellingData.boldSelected = True Then
@@ -534,9 +536,8 @@ Partial Public Class SubmitAuction
 
                         Else
 
-                            ' Select values are added unescaped, so they must already be ASCII and
-                            ' free of "&" and "=".
-                            Param = Param & "&" & n.name & "=" & n.value
+                            ' Other select values are escaped as EUC-JP like the text fields.
+                            Param = Param & "&" & n.name & "=" & HttpUtility.UrlEncode(n.value, System.Text.Encoding.GetEncoding("euc-jp"))
                         End If
                     End If
                 Catch ex As Exception
