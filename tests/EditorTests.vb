@@ -39,10 +39,11 @@ Public Class EditorTests
                    Dim list7 As ComboBox = Ctl(Of ComboBox)(form, "shiplist7")
                    list7.SelectedIndex = 1
                    Assert.Equal("200", Ctl(Of Control)(form, "shipvalue7").Text)
-                   Ui.OnShown(Of AuctionMagic.SettingForm)(Sub(f)
-                                                               f.Close()
-                                                               passes += 1
-                                                           End Sub)
+                   Dim closeAsIs As Action(Of AuctionMagic.SettingForm) = Sub(f)
+                                                                              f.Close()
+                                                                              passes += 1
+                                                                          End Sub
+                   Ui.OnShown(closeAsIs)
                    Ui.Click(form, "MenuItem22")
                    Assert.True(Ui.WaitFor(Function() passes = 2))
                    Assert.Equal(2, Ui.Messages.Count)
@@ -50,10 +51,7 @@ Public Class EditorTests
                    ' A setting.xml that can't be read is shown as an error, and closing keeps it and the window.
                    Dim broken As String = File.ReadAllText(DataFile("setting.xml")).Substring(0, 200)
                    File.WriteAllText(DataFile("setting.xml"), broken)
-                   Ui.OnShown(Of AuctionMagic.SettingForm)(Sub(f)
-                                                               f.Close()
-                                                               passes += 1
-                                                           End Sub)
+                   Ui.OnShown(closeAsIs)
                    Ui.Click(form, "MenuItem22")
                    Assert.True(Ui.WaitFor(Function() passes = 3))
                    Assert.Contains("XML", Ui.Messages(2))
