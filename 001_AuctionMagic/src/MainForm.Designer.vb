@@ -1,5 +1,12 @@
+Imports System.Drawing.Imaging
+Imports System.Drawing.Drawing2D
+
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
+
+#Region " Windows Form Designer generated code "
+
+#End Region
 
     Friend WithEvents OptionMinimum As System.Windows.Forms.TextBox
     Friend WithEvents GroupBox8 As System.Windows.Forms.GroupBox
