@@ -5,8 +5,6 @@ Imports System.Text
 Imports System.Xml.Serialization
 
 Imports Microsoft.VisualBasic.ControlChars
-Imports mshtml
-Imports SHDocVw
 Imports AxSHDocVw
 
 Partial Public Class MainForm

@@ -3,7 +3,6 @@ Imports System.Text
 Imports System.IO
 Imports System.Xml
 Imports System.Net
-Imports mshtml
 
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form

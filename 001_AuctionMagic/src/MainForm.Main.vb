@@ -4,7 +4,6 @@ Imports System.IO
 Imports System.Security.Cryptography
 Imports Microsoft.Win32
 Imports AxSHDocVw
-Imports mshtml
 Imports System.Web.HttpUtility
 
 Partial Public Class MainForm

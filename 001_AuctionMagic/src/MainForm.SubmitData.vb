@@ -5,7 +5,6 @@ Imports System.ComponentModel
 Imports System.ComponentModel.Design
 Imports System.Drawing
 Imports System.Web.HttpUtility
-Imports mshtml
 Imports Microsoft.Win32
 
 Partial Public Class MainForm

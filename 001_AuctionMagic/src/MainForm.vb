@@ -1,5 +1,3 @@
-Imports mshtml
-
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
     ''' <summary>
