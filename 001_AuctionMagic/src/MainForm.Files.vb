@@ -308,7 +308,7 @@ Partial Public Class MainForm
 
     ''' <summary>
     ''' Replaces the nine characters Windows forbids in file names with "_", e.g. "a/b:c?" becomes
-    ''' "a_b_c_". This cannot be reversed, unlike the "_}n" escapes read in Form1_Load.
+    ''' "a_b_c_". This cannot be reversed, unlike the "_}n" escapes read in MainForm_Load.
     ''' </summary>
     Public Function CheckFileName(ByVal filename As String)
         filename = filename.Replace("""", "_")
@@ -457,7 +457,7 @@ Partial Public Class MainForm
     ''' files are loaded. A file named on the command line is applied last, so it overrides the
     ''' template.
     ''' </summary>
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub MainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If System.IO.File.Exists(System.Windows.Forms.Application.StartupPath & "\Regist.dat") Then
             Try
                 Dim fileStream As New FileStream(System.Windows.Forms.Application.StartupPath & "\Regist.dat", System.IO.FileMode.Open)

@@ -47,7 +47,7 @@ Partial Public Class MainForm
 		End If
 	End Sub
 
-	Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles button_shipreset.Click
+	Private Sub button_shipreset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles button_shipreset.Click
 		shipvalue1.Text = ShipLink(0)
 		shipvalue2.Text = ShipLink(1)
 		shipvalue3.Text = ShipLink(2)
@@ -92,7 +92,7 @@ Partial Public Class MainForm
 		End If
 	End Sub
 
-	Private Sub Button8_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
+	Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
 		Dim myProcess As New Process()
 		Process.Start(Directory & "\Data\" & SaveCategory.SelectedItem.ToString)
 	End Sub

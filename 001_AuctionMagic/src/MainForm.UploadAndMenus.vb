@@ -253,7 +253,7 @@ Partial Public Class MainForm
   ''' <summary>
   ''' Runs after the form has closed, so the category list is saved on every exit.
   ''' </summary>
-  Private Sub Form1_UnLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+  Private Sub MainForm_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
     SaveCategoryList()
   End Sub
 
