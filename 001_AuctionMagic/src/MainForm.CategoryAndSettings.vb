@@ -133,8 +133,6 @@ Partial Public Class MainForm
             End If
         End If
 
-        Dim type As Integer = 2
-
         If Date.Now.Hour < 12 And AucTerm.SelectedIndex = 0 And AucClosingTime.SelectedIndex <= Date.Now.Hour Then
             Label24.Text = "期間：" & (AucTerm.SelectedIndex + 0).ToString & "日"
             Label37.Text = Date.Now.AddDays(AucTerm.SelectedIndex + 1).ToString("yyyy/MM/dd") & "(" & WeekdayName(Weekday(Date.Now.AddDays(AucTerm.SelectedIndex + 1), FirstDayOfWeek.Sunday)).Substring(0, 1) & ")"

@@ -236,7 +236,7 @@ Partial Public Class MainForm
             Dim writer As StreamWriter = New StreamWriter(Directory & "./Buffer.html", False, Encoding.GetEncoding("Shift_JIS"))
             Try
                 Try
-                    Dim num2 As Integer
+                    Dim i As Integer
                     If AucCategory.Text <> "" Then
                         If CategoryList.SelectedItems.Count = 1 Then
                             writer.Write("出品先：<a href=""" + AucCategory.Tag + """ target=_blank>" + CategoryList.SelectedItems(0).SubItems(0).Text + "</a><br><br>")
@@ -249,11 +249,10 @@ Partial Public Class MainForm
                     writer.Write("<center>")
                     ' Every picture is written, not just the first three. ChrW(12288) is U+3000,
                     ' the ideographic space between images.
-                    Dim num1 As Integer = (Me.PictureList.Items.Count - 1)
-                    num2 = 0
-                    Do While (num2 <= num1)
-                        writer.Write(("<a href=""" & Me.PictureList.Items(num2).SubItems(2).Text & """ target=_blank><img src=""" & Me.PictureList.Items(num2).SubItems(2).Text & """ border=0 width=30% alt=""画像" & (num2 + 1).ToString & """></a>" & ChrW(12288)))
-                        num2 += 1
+                    i = 0
+                    Do While i < Me.PictureList.Items.Count
+                        writer.Write("<a href=""" & Me.PictureList.Items(i).SubItems(2).Text & """ target=_blank><img src=""" & Me.PictureList.Items(i).SubItems(2).Text & """ border=0 width=30% alt=""画像" & (i + 1).ToString & """></a>" & ChrW(12288))
+                        i += 1
                     Loop
                     writer.Write("<br><br></center>")
                     If (Me.AutoBr.Checked = True) Then
@@ -266,9 +265,8 @@ Partial Public Class MainForm
                     If (Not Me.Edition = True) Then
                         writer.Write("<p align=""right""><a href=""http://www.auction-tools.example/"" target=""new""><font size=""2"" color=""#666666"">こちらのオークションは、おまかせ君を利用して出品されました。</font></a></p>")
                     End If
-                Catch exception1 As Exception
-                    Dim exception As Exception = exception1
-                    MessageBox.Show(exception.ToString)
+                Catch ex As Exception
+                    MessageBox.Show(ex.ToString)
                 End Try
             Finally
                 ' The writer is closed before Navigate so the browser reads a complete, flushed
@@ -276,7 +274,7 @@ Partial Public Class MainForm
                 writer.Close()
             End Try
             Me.BrowserFlag = ""
-            Me.AxWebBrowser1.Navigate((Me.Directory & "./Buffer.html"))
+            Me.AxWebBrowser1.Navigate(Me.Directory & "./Buffer.html")
         End If
     End Sub
 
@@ -292,7 +290,7 @@ Partial Public Class MainForm
                     Me.PictureBox.Image = Nothing
                     Me.InputSellingData(LoadSellingData(Me.OpenFileDialog.FileName))
                 End If
-                Me.DummyChar = &H61
+                Me.DummyChar = 97
             End If
         End If
     End Sub
@@ -355,7 +353,7 @@ Partial Public Class MainForm
             Me.ReloadShipValue()
             Me.Text = ("おまかせ君エディター " & Me.Version & " - 新規ファイル")
             Me.CurrentFile = ""
-            Me.DummyChar = &H61
+            Me.DummyChar = 97
         End If
     End Sub
 
@@ -440,7 +438,7 @@ Partial Public Class MainForm
     Private Sub Price_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles AucQuan.KeyPress, OptionPower.KeyPress, StartPrice.KeyPress, HopePrice.KeyPress, AucCategory.KeyPress, OptionMinimum.KeyPress
         ' Only digits and Backspace get through, so typed values are non-negative integers. The
         ' category code box is filtered the same way.
-        If (((e.KeyChar < "0"c) Or (e.KeyChar > "9"c)) And (Not CType(e.KeyChar, String) = ControlChars.Back)) Then
+        If (((e.KeyChar < "0"c) Or (e.KeyChar > "9"c)) And (Not e.KeyChar = ControlChars.Back)) Then
             e.Handled = True
         End If
     End Sub

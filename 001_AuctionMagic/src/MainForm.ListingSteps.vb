@@ -111,8 +111,7 @@ Partial Public Class MainForm
                 'カテゴリーリスト出現
                 If e.uRL Like "*/submit?category=*" Then
 
-                    ' e.uRL is an Object, so it is converted to a String for CategoryAnalysis.
-                    CategoryAnalysis(CStr(e.uRL))
+                    CategoryAnalysis(e.uRL)
 
                     'カテゴリー指定画面出現（特殊）
                 ElseIf e.uRL Like "*/jp/show/submit" Then
@@ -169,7 +168,7 @@ Partial Public Class MainForm
                             '画像がない場合は直接データを送信
                             If CurrentSellingData.PicturePath(0) = "" Then
 
-                                Dim uri As New System.Uri(CStr(e.uRL))
+                                Dim uri As New System.Uri(e.uRL)
                                 BrowserFlag = "6_LastConfirm"
 
                                 '---ステータス表示
@@ -178,7 +177,7 @@ Partial Public Class MainForm
 
                                 ' When a form named "draft" comes first, the listing form is
                                 ' forms(1). The last argument of SubmitData is that form index.
-                                If CType(AxWebBrowser1.Document.forms(0).name, String) = "draft" Then
+                                If AxWebBrowser1.Document.forms(0).name = "draft" Then
                                     SubmitData("http://" + uri.Host.ToString + AxWebBrowser1.Document.forms(1).action, 1)
                                 Else
                                     SubmitData("http://" + uri.Host.ToString + AxWebBrowser1.Document.forms(0).action, 0)
@@ -193,7 +192,7 @@ Partial Public Class MainForm
                             '1枚以上の画像がある場合 
                             BrowserFlag = "2_PictureUpload"
 
-                            If CType(AxWebBrowser1.Document.forms(0).name, String) = "draft" Then
+                            If AxWebBrowser1.Document.forms(0).name = "draft" Then
                                 ' This runs submitDescription and posts the auction form to
                                 ' /f/imgup/ on the host named in the uploadserver field.
                                 AxWebBrowser1.Navigate("javascript:submitDescription();Ya.submit(document.auction,'http://" + AxWebBrowser1.Document.forms(1).uploadserver.value + "/f/imgup/');")
@@ -264,7 +263,7 @@ Partial Public Class MainForm
                     Case "5_SubmitData"
 
                         Try
-                            Dim uri As New System.Uri(CStr(e.uRL))
+                            Dim uri As New System.Uri(e.uRL)
 
                             '1回目の出品確認
                             BrowserFlag = "6_LastConfirm"
@@ -272,7 +271,7 @@ Partial Public Class MainForm
                             ProgressBar1.Value += 1
                             StatusLabel.Text = "商品データ送信中"
 
-                            If CType(AxWebBrowser1.Document.forms(0).name, String) = "draft" Then
+                            If AxWebBrowser1.Document.forms(0).name = "draft" Then
                                 SubmitData("http://" + uri.Host.ToString + AxWebBrowser1.Document.forms(1).action, 1)
                             Else
                                 SubmitData("http://" + uri.Host.ToString + AxWebBrowser1.Document.forms(0).action, 0)
@@ -292,7 +291,7 @@ Partial Public Class MainForm
                         BrowserFlag = ""
 
                         'エラーメッセージの確認
-                        If CType(AxWebBrowser1.Document.body.innerHTML, String).IndexOf("<DIV class=decErrorBox>") <> -1 Then
+                        If AxWebBrowser1.Document.body.innerHTML.IndexOf("<DIV class=decErrorBox>") <> -1 Then
                             ' The match is exact text, including tag case and the unquoted class
                             ' attribute.
                             StatusLabel.Text = "エラーメッセージがあります"

@@ -93,7 +93,6 @@ Partial Public Class MainForm
 	End Sub
 
 	Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
-		Dim myProcess As New Process()
 		Process.Start(Directory & "\Data\" & SaveCategory.SelectedItem.ToString)
 	End Sub
 
@@ -118,7 +117,6 @@ Partial Public Class MainForm
 
 	Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click, MenuItem29.Click
 		If File.Exists(Directory & "\AuctionMagicManager.exe") Then
-			Dim myProcess As New Process()
 			Process.Start(Directory & "\AuctionMagicManager.exe")
 		Else
 			MessageBox.Show("おまかせ君がインストールされていません。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -165,7 +163,6 @@ Partial Public Class MainForm
 	End Sub
 
 	Private Sub MenuItem37_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem37.Click
-		Dim myProcess As New Process()
 		Process.Start(Me.Directory & "\Data")
 	End Sub
 
@@ -235,7 +232,6 @@ Partial Public Class MainForm
 
 	Private Sub MenuItem39_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem39.Click
 		If File.Exists(Directory & "\Regist.exe") Then
-			Dim myProcess As New Process()
 			Process.Start(Directory & "\Regist.exe")
 		Else
 			MessageBox.Show("レジストツールが見つかりません。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Information)

@@ -507,8 +507,8 @@ Partial Public Class MainForm
       End If
     End If
 
-    Dim as0 As AppSetting = New AppSetting
-    as0.SaveAppSetting(Me)
+    Dim setting As New AppSetting
+    setting.SaveAppSetting(Me)
   End Sub
 
 End Class
