@@ -67,7 +67,7 @@ Partial Public Class MainForm
       ' loaded document.
       Dim sndHeader As String = "Referer: " + AxWebBrowser1.LocationURL + vbNewLine + "Content-Type: multipart/form-data; boundary=" + bdr + "" + vbNewLine + "Cookie: " + AxWebBrowser1.Document.cookie + vbNewLine
       '--cookieを取得してPOST送信
-      Dim Image1(), Image2(), Image3(), tailImg(), tmpImg2(), tmpImg3(), tmpImg4() As Byte
+      Dim Image1(), Image2(), Image3(), Tail(), Header1(), Header2(), Header3() As Byte
       Dim Data As String
       Dim headerString1 As String 'ヘッダーデータ
       Dim info1 As System.IO.FileInfo
@@ -76,9 +76,9 @@ Partial Public Class MainForm
       Dim bin2 As System.IO.BinaryReader
       Dim info3 As System.IO.FileInfo
       Dim bin3 As System.IO.BinaryReader
-      Dim Noimg As Boolean
+      Dim HasImage2 As Boolean
       Dim byteString() As Byte
-      Noimg = True
+      HasImage2 = True
 
       '画像１開始
       If PictureList.Items.Count > 0 Then
@@ -95,7 +95,7 @@ Partial Public Class MainForm
           Else
             headerString1 = "--" & bdr & vbNewLine & "Content-Disposition: form-data; name=""ImageFile1""; filename=""" & PictureList.Items(0).SubItems(2).Text & """" & vbNewLine & "Content-Type: image/pjpeg" & vbNewLine & vbNewLine
           End If
-          tmpImg2 = System.Text.Encoding.ASCII.GetBytes(headerString1)
+          Header1 = System.Text.Encoding.ASCII.GetBytes(headerString1)
         Else
           MessageBox.Show("画像ファイル1が開けません。", "画像エラー(1)", MessageBoxButtons.OK, MessageBoxIcon.Information)
           ' Exit Try skips building and posting entirely, so one unreadable picture stops the
@@ -119,18 +119,18 @@ Partial Public Class MainForm
           Else
             headerString1 = vbNewLine & "--" & bdr & vbNewLine & "Content-Disposition: form-data; name=""ImageFile2""; filename=""" & PictureList.Items(1).SubItems(2).Text & """" & vbNewLine & "Content-Type: image/pjpeg" & vbNewLine & vbNewLine
           End If
-          tmpImg3 = System.Text.Encoding.ASCII.GetBytes(headerString1)
+          Header2 = System.Text.Encoding.ASCII.GetBytes(headerString1)
         Else
           MessageBox.Show("画像ファイル2が開けません。", "画像エラー(2)", MessageBoxButtons.OK, MessageBoxIcon.Information)
           Exit Try
         End If
       Else
-        ' With fewer than two pictures, ImageFile2 is still sent as an empty part. Noimg is
+        ' With fewer than two pictures, ImageFile2 is still sent as an empty part. HasImage2 is
         ' cleared, so ImageFile3 then gets no part at all.
         headerString1 = vbNewLine & "--" & bdr & vbNewLine & "Content-Disposition: form-data; name=""ImageFile2""; filename=""""" & vbNewLine & "Content-Type: application/octet-stream" & vbNewLine & vbNewLine
-        tmpImg3 = System.Text.Encoding.ASCII.GetBytes(headerString1)
+        Header2 = System.Text.Encoding.ASCII.GetBytes(headerString1)
         Image2 = New Byte(-1) {}
-        Noimg = False
+        HasImage2 = False
       End If
 
       '画像３開始
@@ -146,19 +146,19 @@ Partial Public Class MainForm
           Else
             headerString1 = vbNewLine & "--" & bdr & vbNewLine & "Content-Disposition: form-data; name=""ImageFile3""; filename=""" & PictureList.Items(2).SubItems(2).Text & """" & vbNewLine & "Content-Type: image/pjpeg" & vbNewLine & vbNewLine
           End If
-          tmpImg4 = System.Text.Encoding.ASCII.GetBytes(headerString1)
+          Header3 = System.Text.Encoding.ASCII.GetBytes(headerString1)
         Else
           MessageBox.Show("画像ファイル3が開けません。", "画像エラー(3)", MessageBoxButtons.OK, MessageBoxIcon.Information)
           Exit Try
         End If
       Else
-        ' ImageFile3 gets an empty part only when picture 2 was present. Otherwise tmpImg4 stays
+        ' ImageFile3 gets an empty part only when picture 2 was present. Otherwise Header3 stays
         ' empty and the tail directly follows the ImageFile2 part.
-        If Noimg Then
+        If HasImage2 Then
           headerString1 = vbNewLine & "--" & bdr & vbNewLine & "Content-Disposition: form-data; name=""ImageFile3""; filename=""""" & vbNewLine & "Content-Type: application/octet-stream" & vbNewLine & vbNewLine
-          tmpImg4 = System.Text.Encoding.ASCII.GetBytes(headerString1)
+          Header3 = System.Text.Encoding.ASCII.GetBytes(headerString1)
         Else
-          tmpImg4 = New Byte(-1) {}
+          Header3 = New Byte(-1) {}
         End If
         Image3 = New Byte(-1) {}
       End If
@@ -178,47 +178,47 @@ Partial Public Class MainForm
       ' Closing boundary: "--" + boundary + "--".
       Data = Data & "--" & bdr & "--" & vbNewLine
 
-      tailImg = System.Text.Encoding.GetEncoding("euc-jp").GetBytes(Data)
+      Tail = System.Text.Encoding.GetEncoding("euc-jp").GetBytes(Data)
       ' ReDim takes the upper bound, hence the -1: seven arrays totalling 5000 bytes give
       ' ReDim(4999), which holds exactly 5000 bytes. The copies below fill it in this fixed order:
       ' header 1, image 1, header 2, image 2, header 3, image 3, tail.
-      ReDim byteString(tmpImg2.Length + tmpImg3.Length + tmpImg4.Length + Image1.Length + Image2.Length + Image3.Length + tailImg.Length - 1)
+      ReDim byteString(Header1.Length + Header2.Length + Header3.Length + Image1.Length + Image2.Length + Image3.Length + Tail.Length - 1)
       '-- バイト配列byteString にデータを合体
 
-      Dim tmplink As Integer = 0
+      Dim offset As Integer = 0
 
-      For i = 0 To tmpImg2.Length - 1
-        byteString(tmplink + i) = tmpImg2(i)
+      For i = 0 To Header1.Length - 1
+        byteString(offset + i) = Header1(i)
       Next
-      tmplink = tmplink + tmpImg2.Length
+      offset = offset + Header1.Length
 
       For i = 0 To Image1.Length - 1
-        byteString(tmplink + i) = Image1(i)
+        byteString(offset + i) = Image1(i)
       Next
-      tmplink = tmplink + Image1.Length
+      offset = offset + Image1.Length
 
-      For i = 0 To tmpImg3.Length - 1
-        byteString(tmplink + i) = tmpImg3(i)
+      For i = 0 To Header2.Length - 1
+        byteString(offset + i) = Header2(i)
       Next
-      tmplink = tmplink + tmpImg3.Length
+      offset = offset + Header2.Length
 
       For i = 0 To Image2.Length - 1
-        byteString(tmplink + i) = Image2(i)
+        byteString(offset + i) = Image2(i)
       Next
-      tmplink = tmplink + Image2.Length
+      offset = offset + Image2.Length
 
-      For i = 0 To tmpImg4.Length - 1
-        byteString(tmplink + i) = tmpImg4(i)
+      For i = 0 To Header3.Length - 1
+        byteString(offset + i) = Header3(i)
       Next
-      tmplink = tmplink + tmpImg4.Length
+      offset = offset + Header3.Length
 
       For i = 0 To Image3.Length - 1
-        byteString(tmplink + i) = Image3(i)
+        byteString(offset + i) = Image3(i)
       Next
-      tmplink = tmplink + Image3.Length
+      offset = offset + Image3.Length
 
-      For i = 0 To tailImg.Length - 1
-        byteString(tmplink + i) = tailImg(i)
+      For i = 0 To Tail.Length - 1
+        byteString(offset + i) = Tail(i)
       Next
 
       ' Passing post data makes Navigate2 send a POST rather than a GET.
@@ -235,13 +235,13 @@ Partial Public Class MainForm
     ' Only loads started for category lookup are handled. The path is read from the categoryPath
     ' element's text.
     If BrowserFlag = "Category" Then    'カテゴリ取得
-      Dim str As Object
-      Dim str2 As String
+      Dim element As Object
+      Dim path As String
 
       Try
-        str = AxWebBrowser2.Document.getElementById("categoryPath")
-        str2 = str.innerText
-        CategoryListAdd(str2)
+        element = AxWebBrowser2.Document.getElementById("categoryPath")
+        path = element.innerText
+        CategoryListAdd(path)
       Catch ex As Exception
         MessageBox.Show("カテゴリの取得に失敗しました。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
       End Try

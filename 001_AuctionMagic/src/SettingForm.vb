@@ -44,88 +44,88 @@ Partial Public Class SettingForm
     ''' any field is over the limit.
     ''' </summary>
     Private Sub SettingForm_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        Dim bytecnt As String = ""
+        Dim errors As String = ""
         '支払方法
         If System.Text.Encoding.GetEncoding("Shift_JIS").GetByteCount(PayMethod1.Text) > 30 Then
-            bytecnt += "・支払方法1を15文字以内で入力してください。" & vbNewLine
+            errors += "・支払方法1を15文字以内で入力してください。" & vbNewLine
         End If
         If System.Text.Encoding.GetEncoding("Shift_JIS").GetByteCount(PayMethod2.Text) > 30 Then
-            bytecnt += "・支払方法2を15文字以内で入力してください。" & vbNewLine
+            errors += "・支払方法2を15文字以内で入力してください。" & vbNewLine
         End If
         If System.Text.Encoding.GetEncoding("Shift_JIS").GetByteCount(PayMethod3.Text) > 30 Then
-            bytecnt += "・支払方法3を15文字以内で入力してください。" & vbNewLine
+            errors += "・支払方法3を15文字以内で入力してください。" & vbNewLine
         End If
         If System.Text.Encoding.GetEncoding("Shift_JIS").GetByteCount(PayMethod4.Text) > 30 Then
-            bytecnt += "・支払方法4を15文字以内で入力してください。" & vbNewLine
+            errors += "・支払方法4を15文字以内で入力してください。" & vbNewLine
         End If
 
         '振込先
         If System.Text.Encoding.GetEncoding("Shift_JIS").GetByteCount(BankName1.Text) > 30 Then
-            bytecnt += "・振込先1を15文字以内で入力してください。" & vbNewLine
+            errors += "・振込先1を15文字以内で入力してください。" & vbNewLine
         End If
         If System.Text.Encoding.GetEncoding("Shift_JIS").GetByteCount(BankName2.Text) > 30 Then
-            bytecnt += "・振込先2を15文字以内で入力してください。" & vbNewLine
+            errors += "・振込先2を15文字以内で入力してください。" & vbNewLine
         End If
         If System.Text.Encoding.GetEncoding("Shift_JIS").GetByteCount(BankName3.Text) > 30 Then
-            bytecnt += "・振込先3を15文字以内で入力してください。" & vbNewLine
+            errors += "・振込先3を15文字以内で入力してください。" & vbNewLine
         End If
         If System.Text.Encoding.GetEncoding("Shift_JIS").GetByteCount(BankName4.Text) > 30 Then
-            bytecnt += "・振込先4を15文字以内で入力してください。" & vbNewLine
+            errors += "・振込先4を15文字以内で入力してください。" & vbNewLine
         End If
         If System.Text.Encoding.GetEncoding("Shift_JIS").GetByteCount(BankName5.Text) > 30 Then
-            bytecnt += "・振込先5を15文字以内で入力してください。" & vbNewLine
+            errors += "・振込先5を15文字以内で入力してください。" & vbNewLine
         End If
         If System.Text.Encoding.GetEncoding("Shift_JIS").GetByteCount(BankName6.Text) > 30 Then
-            bytecnt += "・振込先6を15文字以内で入力してください。" & vbNewLine
+            errors += "・振込先6を15文字以内で入力してください。" & vbNewLine
         End If
         If System.Text.Encoding.GetEncoding("Shift_JIS").GetByteCount(BankName7.Text) > 30 Then
-            bytecnt += "・振込先7を15文字以内で入力してください。" & vbNewLine
+            errors += "・振込先7を15文字以内で入力してください。" & vbNewLine
         End If
         If System.Text.Encoding.GetEncoding("Shift_JIS").GetByteCount(BankName8.Text) > 30 Then
-            bytecnt += "・振込先8を15文字以内で入力してください。" & vbNewLine
+            errors += "・振込先8を15文字以内で入力してください。" & vbNewLine
         End If
         If System.Text.Encoding.GetEncoding("Shift_JIS").GetByteCount(BankName9.Text) > 30 Then
-            bytecnt += "・振込先9を15文字以内で入力してください。" & vbNewLine
+            errors += "・振込先9を15文字以内で入力してください。" & vbNewLine
         End If
         If System.Text.Encoding.GetEncoding("Shift_JIS").GetByteCount(BankName10.Text) > 30 Then
-            bytecnt += "・振込先10を15文字以内で入力してください。" & vbNewLine
+            errors += "・振込先10を15文字以内で入力してください。" & vbNewLine
         End If
         '配送方法
         If System.Text.Encoding.GetEncoding("Shift_JIS").GetByteCount(ShipName1.Text) > 30 Then
-            bytecnt += "・配送方法1を15文字以内で入力してください。" & vbNewLine
+            errors += "・配送方法1を15文字以内で入力してください。" & vbNewLine
         End If
         If System.Text.Encoding.GetEncoding("Shift_JIS").GetByteCount(ShipName2.Text) > 30 Then
-            bytecnt += "・配送方法2を15文字以内で入力してください。" & vbNewLine
+            errors += "・配送方法2を15文字以内で入力してください。" & vbNewLine
         End If
         If System.Text.Encoding.GetEncoding("Shift_JIS").GetByteCount(ShipName3.Text) > 30 Then
-            bytecnt += "・配送方法3を15文字以内で入力してください。" & vbNewLine
+            errors += "・配送方法3を15文字以内で入力してください。" & vbNewLine
         End If
         If System.Text.Encoding.GetEncoding("Shift_JIS").GetByteCount(ShipName4.Text) > 30 Then
-            bytecnt += "・配送方法4を15文字以内で入力してください。" & vbNewLine
+            errors += "・配送方法4を15文字以内で入力してください。" & vbNewLine
         End If
         If System.Text.Encoding.GetEncoding("Shift_JIS").GetByteCount(ShipName5.Text) > 30 Then
-            bytecnt += "・配送方法5を15文字以内で入力してください。" & vbNewLine
+            errors += "・配送方法5を15文字以内で入力してください。" & vbNewLine
         End If
         If System.Text.Encoding.GetEncoding("Shift_JIS").GetByteCount(ShipName6.Text) > 30 Then
-            bytecnt += "・配送方法6を15文字以内で入力してください。" & vbNewLine
+            errors += "・配送方法6を15文字以内で入力してください。" & vbNewLine
         End If
         If System.Text.Encoding.GetEncoding("Shift_JIS").GetByteCount(ShipName7.Text) > 30 Then
-            bytecnt += "・配送方法7を15文字以内で入力してください。" & vbNewLine
+            errors += "・配送方法7を15文字以内で入力してください。" & vbNewLine
         End If
 
         If System.Text.Encoding.GetEncoding("Shift_JIS").GetByteCount(ShipName8.Text) > 30 Then
-            bytecnt += "・配送方法8を15文字以内で入力してください。" & vbNewLine
+            errors += "・配送方法8を15文字以内で入力してください。" & vbNewLine
         End If
         If System.Text.Encoding.GetEncoding("Shift_JIS").GetByteCount(ShipName9.Text) > 30 Then
-            bytecnt += "・配送方法9を15文字以内で入力してください。" & vbNewLine
+            errors += "・配送方法9を15文字以内で入力してください。" & vbNewLine
         End If
         If System.Text.Encoding.GetEncoding("Shift_JIS").GetByteCount(ShipName10.Text) > 30 Then
-            bytecnt += "・配送方法10を15文字以内で入力してください。" & vbNewLine
+            errors += "・配送方法10を15文字以内で入力してください。" & vbNewLine
         End If
 
         ' All errors are collected first so they appear in a single message box.
-        If bytecnt <> "" Then
-            MessageBox.Show(bytecnt, "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        If errors <> "" Then
+            MessageBox.Show(errors, "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
             ' Cancelling keeps the dialog open. Nothing reaches the main window or the file until
             ' every field passes.
             e.Cancel = True
