@@ -8,7 +8,6 @@ Imports System.Runtime.InteropServices
 Imports Microsoft.VisualBasic.DateAndTime
 Imports System.Security.Cryptography
 Imports AxSHDocVw
-Imports SHDocVw
 
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form

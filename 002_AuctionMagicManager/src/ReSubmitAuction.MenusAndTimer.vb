@@ -1,13 +1,10 @@
 Imports System
 Imports System.Threading
-Imports SHDocVw
 Imports System.Drawing.Printing
 Imports System.Web
 Imports System.Net.HttpWebRequest
 Imports System.Net.HttpWebResponse
 Imports System.Data.SqlClient
-Imports AuctionMagicManager.RakutenSubmitUtil
-Imports AuctionMagicManager.SubmitAuctions
 Imports System.Web.HttpUtility
 
 Partial Public Class ReSubmitAuction

@@ -1,8 +1,6 @@
 Option Strict Off
 Option Explicit On 
 
-Imports MySrc.Html.Parsing
-Imports MySrc.String
 Imports System.Web.HttpUtility
 Imports Microsoft.Win32
 

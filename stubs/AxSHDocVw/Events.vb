@@ -68,9 +68,3 @@ Namespace AxSHDocVw
     Public Delegate Sub DWebBrowserEvents2_StatusTextChangeEventHandler(ByVal sender As Object, ByVal e As DWebBrowserEvents2_StatusTextChangeEvent)
 
 End Namespace
-
-' The programs import these namespaces of the real interop assemblies without using a type from them.
-Namespace SHDocVw
-End Namespace
-Namespace mshtml
-End Namespace
