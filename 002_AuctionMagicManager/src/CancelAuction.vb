@@ -4,7 +4,7 @@ Imports System.ComponentModel
 
 Public Class CancelAuction
 
-    Private BrowerWrapper As BrowserWrapper
+    Private BrowserWrapper As BrowserWrapper
 
     Private FormsInfo As FormsInfo
 
@@ -85,7 +85,7 @@ Public Class CancelAuction
         ListView.ContextMenu = Nothing
         Me.Start.Enabled = False
         Me.Cancel.Enabled = True
-        BrowerWrapper.ImageOff()
+        BrowserWrapper.ImageOff()
         BrowserFlag = "CancelAuction"
         CurrentItem = 0
         ListView.Items(CurrentItem).SubItems(9).Text = "処理中"
@@ -142,7 +142,7 @@ Public Class CancelAuction
             CurrentItem += 1
             System.GC.Collect()
             If CurrentItem < ListView.Items.Count Then
-                BrowerWrapper.ImageOff()
+                BrowserWrapper.ImageOff()
                 BrowserFlag = "CancelAuction"
                 ListView.Items(CurrentItem).SubItems(9).Text = "処理中"
                 ListView.Items(CurrentItem).Selected = True
@@ -167,8 +167,8 @@ Public Class CancelAuction
     Private Sub CancelAuction_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         'ブラウザラッパーの生成
-        BrowerWrapper = New BrowserWrapper(AxWebBrowser1)
-        BrowerWrapper.FrameOff()
+        BrowserWrapper = New BrowserWrapper(AxWebBrowser1)
+        BrowserWrapper.FrameOff()
 
     End Sub
 
@@ -183,7 +183,7 @@ Public Class CancelAuction
         'ダブルクリックした項目を表示する
         Try
             If ListView.SelectedItems(0).SubItems(0).Text <> "" Then
-                BrowerWrapper.ImageOn()
+                BrowserWrapper.ImageOn()
                 AxWebBrowser1.Navigate("http://page.auctions.yahoo.co.jp/jp/auction/" & ListView.SelectedItems(0).SubItems(0).Text)
             End If
         Catch Err As System.Exception

@@ -50,7 +50,7 @@ Public Class CloseAuction
     Private BrowserFlag As String = ""
     Private CurrentItem As Integer = 0
     Private ParentListView As System.Windows.Forms.ListView
-    Private BrowerWrapper As BrowserWrapper
+    Private BrowserWrapper As BrowserWrapper
     Private FormsInfo As FormsInfo
 
     Private Sub Start_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Start.Click
@@ -65,7 +65,7 @@ Public Class CloseAuction
         ListView.ContextMenu = Nothing
         Start.Enabled = False
         Cancel.Enabled = True
-        BrowerWrapper.ImageOff()
+        BrowserWrapper.ImageOff()
         BrowserFlag = "CloseAuction"
         CurrentItem = 0
         ListView.Items(CurrentItem).SubItems(9).Text = "処理中"
@@ -112,7 +112,7 @@ Public Class CloseAuction
             CurrentItem += 1
             GC.Collect()
             If CurrentItem < ListView.Items.Count Then
-                BrowerWrapper.ImageOff()
+                BrowserWrapper.ImageOff()
                 BrowserFlag = "CloseAuction"
                 ListView.Items(CurrentItem).SubItems(9).Text = "処理中"
                 ListView.Items(CurrentItem).Selected = True
@@ -132,8 +132,8 @@ Public Class CloseAuction
     End Sub
 
     Private Sub CloseAuction_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        BrowerWrapper = New BrowserWrapper(AxWebBrowser1)
-        BrowerWrapper.FrameOff()
+        BrowserWrapper = New BrowserWrapper(AxWebBrowser1)
+        BrowserWrapper.FrameOff()
     End Sub
 
     Private Sub ListView_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView.DoubleClick
@@ -148,7 +148,7 @@ Public Class CloseAuction
 
         Try
             If ListView.SelectedItems(0).SubItems(0).Text <> "" Then
-                BrowerWrapper.ImageOn()
+                BrowserWrapper.ImageOn()
                 AxWebBrowser1.Navigate("http://page.auctions.yahoo.co.jp/jp/auction/" & ListView.SelectedItems(0).SubItems(0).Text)
             End If
         Catch ex As Exception

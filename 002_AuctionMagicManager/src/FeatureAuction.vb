@@ -46,7 +46,7 @@ Public Class FeatureAuction
     Dim BrowserFlag As String = ""
     Dim CurrentItem As Integer = 0
     Dim ParentListView As ListView
-    Dim BrowerWrapper As BrowserWrapper
+    Dim BrowserWrapper As BrowserWrapper
     Dim FormsInfo As FormsInfo
 
     Private Sub Start_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Start.Click
@@ -84,7 +84,7 @@ Public Class FeatureAuction
         Cancel.Enabled = True
         goNextFeature.Enabled = True
 
-        BrowerWrapper.ImageOff()
+        BrowserWrapper.ImageOff()
         BrowserFlag = "FeatureAuction"
         CurrentItem = 0
         ListView.Items(CurrentItem).SubItems(10).Text = "処理中"
@@ -165,8 +165,8 @@ Public Class FeatureAuction
     End Sub
 
     Private Sub FeatureAuction_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        BrowerWrapper = New BrowserWrapper(AxWebBrowser1)
-        BrowerWrapper.FrameOff()
+        BrowserWrapper = New BrowserWrapper(AxWebBrowser1)
+        BrowserWrapper.FrameOff()
         If File.Exists(Application.StartupPath & "\Data\omakaseDefault.xml") = True Then
             ' The stream is closed in Finally even if deserialization throws.
             Dim fo As New FileStream(Application.StartupPath & "\Data\omakaseDefault.xml", FileMode.Open)
@@ -199,7 +199,7 @@ Public Class FeatureAuction
         CurrentItem += 1
         System.GC.Collect()
         If CurrentItem < ListView.Items.Count Then
-            BrowerWrapper.ImageOff()
+            BrowserWrapper.ImageOff()
             BrowserFlag = "FeatureAuction"
             ListView.Items(CurrentItem).SubItems(10).Text = "処理中"
             ListView.Items(CurrentItem).Selected = True
@@ -222,7 +222,7 @@ Public Class FeatureAuction
 
         Try
             If ListView.SelectedItems(0).SubItems(0).Text <> "" Then
-                BrowerWrapper.ImageOn()
+                BrowserWrapper.ImageOn()
                 AxWebBrowser1.Navigate("http://page.auctions.yahoo.co.jp/jp/auction/" & ListView.SelectedItems(0).SubItems(0).Text)
             End If
         Catch ex As Exception

@@ -11,9 +11,9 @@ Partial Public Class MainForm
     Private Sub MainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         'ブラウザ
-        BrowerWrapper = New BrowserWrapper(AxWebBrowser1)
-        BrowerWrapper.ImageOn()
-        BrowerWrapper.FrameOff()
+        BrowserWrapper = New BrowserWrapper(AxWebBrowser1)
+        BrowserWrapper.ImageOn()
+        BrowserWrapper.FrameOff()
 
         'レジストチェック 
         Dim ProductKey As String
@@ -366,7 +366,7 @@ SkipCheck:
     End Sub
 
     Private Sub TreeView1_AfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TreeView1.AfterSelect
-        BrowerWrapper.ImageOn()
+        BrowserWrapper.ImageOn()
         ' Any child node of the root lists files. For the top-level nodes, index 0 (the root) does
         ' nothing here.
         If Not (e.Node.Parent Is Nothing) Then

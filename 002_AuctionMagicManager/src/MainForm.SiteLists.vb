@@ -275,7 +275,7 @@ Partial Public Class MainForm
             '終了オークションの場合
             If Me.ListView2.Items.Count > 0 Then
                 ' ImageOff is paired with ImageOn on every path that ends the run.
-                BrowerWrapper.ImageOff()
+                BrowserWrapper.ImageOff()
                 Me.BrowserFlag = "getDetailData1"
                 Me.CurrentPage = 0
                 ' CurrentPage is reused here as a 0-based index into the list. Item 0 is fetched
@@ -286,7 +286,7 @@ Partial Public Class MainForm
             '落札者なしオークションの場合
             If Me.ListView3.Items.Count > 0 Then
                 setListViewVisible(3)
-                BrowerWrapper.ImageOff()
+                BrowserWrapper.ImageOff()
                 Me.BrowserFlag = "getDetailData2"
                 Me.CurrentPage = 0
                 Me.AxWebBrowser1.Navigate("http://page.auctions.yahoo.co.jp/jp/auction/" + Me.ListView3.Items(Me.CurrentPage).SubItems(0).Text)
@@ -316,14 +316,14 @@ Partial Public Class MainForm
             If Edition = False And Me.CurrentPage >= 10 Then
                 System.Windows.Forms.MessageBox.Show("無料版では終了したオークションのアクセス数の取得が10件に制限されます。")
                 Me.BrowserFlag = ""
-                BrowerWrapper.ImageOn()
+                BrowserWrapper.ImageOn()
             Else
-                BrowerWrapper.ImageOff()
+                BrowserWrapper.ImageOff()
                 Me.AxWebBrowser1.Navigate("http://page.auctions.yahoo.co.jp/jp/auction/" + Me.ListView2.Items.Item(Me.CurrentPage).SubItems(0).Text)
             End If
         Else
             Me.BrowserFlag = ""
-            BrowerWrapper.ImageOn()
+            BrowserWrapper.ImageOn()
         End If
 
         ' A full collection is forced after each detail page.
@@ -348,14 +348,14 @@ Partial Public Class MainForm
             If Edition = False And Me.CurrentPage >= 10 Then
                 System.Windows.Forms.MessageBox.Show("無料版では終了したオークションのアクセス数の取得が10件に制限されます。")
                 Me.BrowserFlag = ""
-                BrowerWrapper.ImageOn()
+                BrowserWrapper.ImageOn()
             Else
-                BrowerWrapper.ImageOff()
+                BrowserWrapper.ImageOff()
                 Me.AxWebBrowser1.Navigate("http://page.auctions.yahoo.co.jp/jp/auction/" + Me.ListView3.Items.Item(Me.CurrentPage).SubItems(0).Text)
             End If
         Else
             Me.BrowserFlag = ""
-            BrowerWrapper.ImageOn()
+            BrowserWrapper.ImageOn()
         End If
 
         System.GC.Collect()
@@ -366,7 +366,7 @@ Partial Public Class MainForm
 
         ' With an empty list, nothing is started and BrowserFlag is left unchanged.
         If Me.ListView4.Items.Count > 0 Then '出品中のオークション数が存在する場合
-            BrowerWrapper.ImageOff()
+            BrowserWrapper.ImageOff()
             Me.BrowserFlag = "getDetailData3"
             Me.CurrentPage = 0
             Me.AxWebBrowser1.Navigate("http://page.auctions.yahoo.co.jp/jp/auction/" + Me.ListView4.Items(Me.CurrentPage).SubItems(0).Text)
@@ -394,14 +394,14 @@ Partial Public Class MainForm
             If Edition = False And Me.CurrentPage >= 10 Then
                 System.Windows.Forms.MessageBox.Show("無料版では出品中オークションのアクセス数の取得が10件に制限されます。")
                 Me.BrowserFlag = ""
-                BrowerWrapper.ImageOn()
+                BrowserWrapper.ImageOn()
             Else
-                BrowerWrapper.ImageOff()
+                BrowserWrapper.ImageOff()
                 Me.AxWebBrowser1.Navigate("http://page.auctions.yahoo.co.jp/jp/auction/" + Me.ListView4.Items.Item(Me.CurrentPage).SubItems(0).Text)
             End If
         Else
             Me.BrowserFlag = ""
-            BrowerWrapper.ImageOn()
+            BrowserWrapper.ImageOn()
         End If
 
         System.GC.Collect()

@@ -193,7 +193,7 @@ Partial Public Class MainForm
 
     Friend Edition As Boolean = False
 
-    Private BrowerWrapper As BrowserWrapper
+    Private BrowserWrapper As BrowserWrapper
 
     ''' <summary>
     ''' The version is kept as text so the trailing zero stays. As a Double, "1.80" would become

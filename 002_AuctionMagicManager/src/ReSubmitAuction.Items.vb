@@ -13,7 +13,7 @@ Partial Public Class ReSubmitAuction
     Private Sub StartNextItem()
         Me.ProgressBar1.Value += 1
         Me.CurrentItem += 1
-        BrowerWrapper.ImageOff()
+        BrowserWrapper.ImageOff()
         GC.Collect()
         If Me.CurrentItem < Me.ListView.Items.Count Then
             Me.BrowserFlag = "1_Confirm"
@@ -129,7 +129,7 @@ Partial Public Class ReSubmitAuction
         Me.DateTimePicker1.CustomFormat = "MM/dd HH:mm"
         ' MinDate is fixed at the moment the form loads, so earlier times cannot be picked.
         Me.DateTimePicker1.MinDate = Date.Now
-        BrowerWrapper = New BrowserWrapper(AxWebBrowser1)
+        BrowserWrapper = New BrowserWrapper(AxWebBrowser1)
 
         ' Built-in defaults are set first so the saved file, if present, overrides them. Each
         ' SelectedIndex assignment fires the end-date handler.
@@ -330,7 +330,7 @@ Partial Public Class ReSubmitAuction
             If Me.ListView.SelectedItems(0).SubItems(0).Text <> "" Then
                 ' Images are turned on for this preview page. StartNextItem turns them off again
                 ' for each resubmission.
-                BrowerWrapper.ImageOn()
+                BrowserWrapper.ImageOn()
                 Me.AxWebBrowser1.Navigate("http://page.auctions.yahoo.co.jp/jp/auction/" & Me.ListView.SelectedItems(0).SubItems(0).Text)
             End If
         Catch ex As Exception

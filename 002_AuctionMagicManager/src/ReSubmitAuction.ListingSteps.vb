@@ -278,7 +278,7 @@ Partial Public Class ReSubmitAuction
 
                 ' 最終確認をする
                 If FinalCheck.Checked Then
-                    BrowerWrapper.ImageOn()
+                    BrowserWrapper.ImageOn()
                 End If
 
                 Dim orgActionURL As String = AxWebBrowser1.Document.forms(0).action

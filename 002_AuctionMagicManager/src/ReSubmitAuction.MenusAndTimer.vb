@@ -95,7 +95,7 @@ Partial Public Class ReSubmitAuction
         Cancel.Enabled = True
         goNextSubmit.Enabled = True
 
-        BrowerWrapper.ImageOff()
+        BrowserWrapper.ImageOff()
 
         Me.Text = "一括再出品" + Type + " 【予約中】"
 

@@ -31,7 +31,7 @@ Partial Public Class ReSubmitAuction
         'フラグの操作
         goNextSubmit.Enabled = True '一時停止ボタンをオン
 
-        BrowerWrapper.ImageOff()
+        BrowserWrapper.ImageOff()
 
         'ブラウザの処理中フラグをON
         BrowserFlag = "1_Confirm"
@@ -95,7 +95,7 @@ Partial Public Class ReSubmitAuction
         RetryCounter = RetryCounter + 1
 
         If RetryCounter < 5 Then
-            BrowerWrapper.ImageOff()
+            BrowserWrapper.ImageOff()
 
             ' The retry restarts the item from the first step, "1_Confirm", just as Start does.
             BrowserFlag = "1_Confirm"

@@ -9,7 +9,7 @@ Partial Public Class ReSubmitAuction
     ''' </summary>
     Private ParentListView As System.Windows.Forms.ListView
     Private RetryCounter As Integer = 0
-    Private BrowerWrapper As BrowserWrapper
+    Private BrowserWrapper As BrowserWrapper
     Private FormsInfo As FormsInfo
     Private Type As String
     Private Edition As Boolean

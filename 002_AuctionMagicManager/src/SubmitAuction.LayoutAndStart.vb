@@ -447,7 +447,7 @@ Partial Public Class SubmitAuction
         Cancel.Enabled = True
         goNextSubmit.Enabled = True
 
-        Call BrowerWrapper.ImageOff()
+        Call BrowserWrapper.ImageOff()
 
         ' フラグを更新する
         BrowserFlag = "1_Confirm"

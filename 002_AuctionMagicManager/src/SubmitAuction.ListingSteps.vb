@@ -12,7 +12,7 @@ Partial Public Class SubmitAuction
             Me.ListView.Items(CurrentItem).SubItems(7).Text = "応答エラー"
             MessageBox.Show("サーバーからのエラー応答が頻発しています。" & vbCrLf & "出品する時間帯をずらしてみるなどの対策を取ってください。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Else
-            Me.BrowerWrapper.ImageOff()
+            Me.BrowserWrapper.ImageOff()
             ' Resetting to the first step makes the reloaded category page restart the whole
             ' listing of the current item, including picture upload.
             Me.BrowserFlag = "1_Confirm"   '再入力

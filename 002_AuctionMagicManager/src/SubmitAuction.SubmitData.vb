@@ -598,7 +598,7 @@ Partial Public Class SubmitAuction
 
             'ドキュメントを取得し送信。
             If FinalCheck.Checked Then
-                BrowerWrapper.ImageOn()
+                BrowserWrapper.ImageOn()
             End If
             ' ASCII is enough only because escaped values are pure ASCII; any non-ASCII character
             ' added unescaped is turned into "?". If no field was added, Param is empty,

@@ -324,7 +324,7 @@ Partial Public Class SubmitAuction
         Panel2.Controls.Add(AxWebBrowser1)
 
         ' The wrapper is rebuilt because the old one refers to the disposed control.
-        Me.BrowerWrapper = New BrowserWrapper(AxWebBrowser1)
+        Me.BrowserWrapper = New BrowserWrapper(AxWebBrowser1)
 
     End Function
 
@@ -341,7 +341,7 @@ Partial Public Class SubmitAuction
         ' CurrentItem is also the row whose column 7 shows the status text.
         CurrentItem = CurrentItem + 1
 
-        BrowerWrapper.ImageOff()
+        BrowserWrapper.ImageOff()
         GC.Collect()
 
         If CurrentItem < ListView.Items.Count Then
@@ -404,7 +404,7 @@ Partial Public Class SubmitAuction
     Private Sub ReSubmitAuction_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
 
         ' The wrapper is disposed before the browser control it wraps.
-        BrowerWrapper.Dispose()
+        BrowserWrapper.Dispose()
         If Not AxWebBrowser1 Is Nothing Then
             AxWebBrowser1.Dispose()
         End If
@@ -419,7 +419,7 @@ Partial Public Class SubmitAuction
 
     Private Sub AxWebBrowser1_BeforeNavigate2(ByVal sender As Object, ByVal e As AxSHDocVw.DWebBrowserEvents2_BeforeNavigate2Event) Handles AxWebBrowser1.BeforeNavigate2
         ' Recall runs before every navigation, including the upload POST.
-        BrowerWrapper.Recall()
+        BrowserWrapper.Recall()
     End Sub
 
 #End Region
@@ -501,7 +501,7 @@ Partial Public Class SubmitAuction
 
     Private Sub SubmitAuction_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
 
-        BrowerWrapper = New BrowserWrapper(AxWebBrowser1)
+        BrowserWrapper = New BrowserWrapper(AxWebBrowser1)
         DateTimePicker1.CustomFormat = "MM/dd HH:mm"
         ' MinDate keeps the scheduled start from being set in the past.
         DateTimePicker1.MinDate = System.DateTime.Now
@@ -606,7 +606,7 @@ Partial Public Class SubmitAuction
         Cancel.Enabled = True
         goNextSubmit.Enabled = True
 
-        BrowerWrapper.ImageOff()
+        BrowserWrapper.ImageOff()
 
         Me.Text = "一括出品 【予約中】"
 

@@ -168,7 +168,7 @@ Partial Public Class SubmitAuction
     Private CurrentItem As Integer = 0
     Private ParentListView As ListView
     Private RetryCounter As Integer = 0
-    Private BrowerWrapper As BrowserWrapper
+    Private BrowserWrapper As BrowserWrapper
     Private CurrentSellingData As SellingData
     Private FormsInfo As FormsInfo
     Private Edition As Boolean

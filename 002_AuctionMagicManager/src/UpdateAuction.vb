@@ -14,7 +14,7 @@ Partial Public Class UpdateAuction
     Dim BrowserFlag As String = ""
     Dim CurrentItem As Integer = 0
     Dim ParentListView As ListView
-    Dim BrowerWrapper As BrowserWrapper
+    Dim BrowserWrapper As BrowserWrapper
     Dim FormsInfo As FormsInfo
 
     Public Sub New(ByRef lv As ListView, ByRef fi As FormsInfo)
@@ -87,7 +87,7 @@ Partial Public Class UpdateAuction
         Start.Enabled = False
         Cancel.Enabled = True
         goNextUpdate.Enabled = True
-        BrowerWrapper.ImageOff()
+        BrowserWrapper.ImageOff()
         BrowserFlag = "UpdateAuction"
         CurrentItem = 0
         ListView.Items(CurrentItem).SubItems(9).Text = "処理中"
@@ -138,7 +138,7 @@ Partial Public Class UpdateAuction
                     If CheckBox3.Checked Then Me.AxWebBrowser1.Document.forms(0).wrappingSelected.checked = True
                 Catch
                 End Try
-                If FinalCheck.Checked Then BrowerWrapper.ImageOn()
+                If FinalCheck.Checked Then BrowserWrapper.ImageOn()
                 ' Only the last five form elements are searched for the button. A page without it,
                 ' such as an error page, marks the row and moves on.
                 For i As Integer = Me.AxWebBrowser1.Document.forms(0).elements.length - 5 To Me.AxWebBrowser1.Document.forms(0).elements.length - 1
@@ -191,7 +191,7 @@ Partial Public Class UpdateAuction
     End Sub
 
     Private Sub UpdateAuction_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        BrowerWrapper = New BrowserWrapper(Me.AxWebBrowser1)
+        BrowserWrapper = New BrowserWrapper(Me.AxWebBrowser1)
         ' Only FinalCheck is read from this file. If the file is missing, the designer default is
         ' kept.
         If File.Exists(Application.StartupPath + "\Data\omakaseDefault.xml") Then
@@ -225,7 +225,7 @@ Partial Public Class UpdateAuction
         CurrentItem += 1
         GC.Collect()
         If CurrentItem < ListView.Items.Count Then
-            BrowerWrapper.ImageOff()
+            BrowserWrapper.ImageOff()
             BrowserFlag = "UpdateAuction"
             ListView.Items(CurrentItem).SubItems(9).Text = "処理中"
             ListView.Items(CurrentItem).Selected = True
@@ -245,7 +245,7 @@ Partial Public Class UpdateAuction
         If Cancel.Enabled Then Exit Sub
         Try
             If ListView.SelectedItems(0).SubItems(0).Text <> "" Then
-                BrowerWrapper.ImageOn()
+                BrowserWrapper.ImageOn()
                 AxWebBrowser1.Navigate("http://page.auctions.yahoo.co.jp/jp/auction/" + ListView.SelectedItems(0).SubItems(0).Text)
             End If
         Catch ex As Exception
