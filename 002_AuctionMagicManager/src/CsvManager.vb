@@ -151,7 +151,7 @@ Partial Public Class MainForm
         Return newBytes
     End Function
     'おまかせ君一括登録を起動する
-    Private Sub MenuItem7_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem7.Click
+    Private Sub MenuItem7_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem7.Click
         Dim proc As System.Diagnostics.Process
         If File.Exists(Directory & "\CsvConverter.exe") Then
             If Edition = True Then

@@ -268,7 +268,7 @@ Partial Public Class MainForm
     End Sub
 
     '各リストのアクセス数とウォッチリスト数の取得----------------------------------------
-    Private Sub MenuItem41_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem41.Click
+    Private Sub MenuItem41_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem41.Click
         ' Any view other than ListView2, including ListView1 and ListView4, runs the count fetch
         ' on ListView3.
         If Me.ListView2.Visible = True Then
@@ -362,7 +362,7 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub MenuItem5_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem5.Click
+    Private Sub MenuItem5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem5.Click
 
         ' With an empty list, nothing is started and BrowserFlag is left unchanged.
         If Me.ListView4.Items.Count > 0 Then '出品中のオークション数が存在する場合
@@ -409,7 +409,7 @@ Partial Public Class MainForm
     End Sub
 
     '全選択--------------------------------------------------------
-    Private Sub MenuItem41_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SelectAllFiles_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim item As ListViewItem
         For Each item In Me.ListView1.Items
             item.Selected = True
@@ -434,7 +434,7 @@ Partial Public Class MainForm
     End Sub
 
     'セレクト全選択-----------------------------------------------
-    Private Sub MenuItem7_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SelectAllEnded_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim item1 As ListViewItem
         Dim item2 As ListViewItem
 
@@ -494,7 +494,7 @@ Partial Public Class MainForm
     End Sub
 
     '全選択--------------------------------------------------------
-    Private Sub MenuItem5_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SelectAllSelling_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim item As ListViewItem
         For Each item In Me.ListView4.Items
             item.Selected = True

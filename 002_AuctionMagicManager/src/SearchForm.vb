@@ -19,7 +19,7 @@ Public Class SearchForm
         End If
     End Sub
 
-    Private Sub CancelButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click
+    Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click
         ' Returns No, not Cancel, so callers should test for OK only.
         Me.DialogResult = DialogResult.No
         Me.Close()

@@ -401,7 +401,7 @@ Partial Public Class SubmitAuction
 
 #Region "トップページ表示"
 
-    Private Sub ReSubmitAuction_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
+    Private Sub SubmitAuction_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
 
         ' The wrapper is disposed before the browser control it wraps.
         BrowserWrapper.Dispose()
