@@ -182,7 +182,6 @@ Partial Public Class MainForm
     'レジストを起動
     Private Sub MenuItem45_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem45.Click
         If File.Exists(Directory & "\Regist.exe") Then
-            Dim proc As New System.Diagnostics.Process
             System.Diagnostics.Process.Start(Directory & "\Regist.exe")
         Else
             MessageBox.Show("レジストツールが見つかりません。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -192,7 +191,6 @@ Partial Public Class MainForm
     'おまかせ君エディタ起動
     Private Sub MenuItem47_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem47.Click
         If File.Exists(Directory & "\AuctionMagic.exe") Then
-            Dim proc As New System.Diagnostics.Process
             System.Diagnostics.Process.Start(Directory & "\AuctionMagic.exe")
         Else
             MessageBox.Show("おまかせ君エディターが見つかりません。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -259,24 +257,24 @@ Partial Public Class MainForm
         AxWebBrowser1.Navigate(e.bstrUrl)
     End Sub
     Private Sub MenuItem50_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem50.Click
-        Dim ShowDialog As New SearchForm
+        Dim dialog As New SearchForm
         Dim keywords As String()
-        If ShowDialog.ShowDialog = DialogResult.OK Then
-            keywords = ShowDialog.GetKeywords
+        If dialog.ShowDialog = DialogResult.OK Then
+            keywords = dialog.GetKeywords
             For Each item As ListViewItem In Me.ListView4.Items
-                Dim flag As Boolean = True
+                Dim matches As Boolean = True
                 For Each key As String In keywords
                     If key <> "" Then
                         If item.SubItems(1).Text.IndexOf(key) = -1 Then
-                            flag = False
+                            matches = False
                             Exit For
                         End If
                     End If
                 Next
-                item.Checked = flag
+                item.Checked = matches
             Next
         End If
-        ShowDialog.Dispose()
+        dialog.Dispose()
     End Sub
 End Class
 Public Class SellingData
@@ -364,23 +362,23 @@ Public Class SellingData
 End Class
 Public Class StringControl
     Public Shared Function GetBetween(ByVal src As String, ByVal key1 As String, ByVal key2 As String) As String
-        Dim str1 As Integer
-        Dim str2 As Integer
+        Dim startIndex As Integer
+        Dim endIndex As Integer
         If src.IndexOf(key1) = -1 Then Return ""
-        str1 = src.IndexOf(key1) + key1.Length
-        str2 = src.IndexOf(key2, str1)
-        If str1 <> -1 And str2 > str1 Then Return src.Substring(str1, str2 - str1)
+        startIndex = src.IndexOf(key1) + key1.Length
+        endIndex = src.IndexOf(key2, startIndex)
+        If startIndex <> -1 And endIndex > startIndex Then Return src.Substring(startIndex, endIndex - startIndex)
         Return ""
     End Function
     Public Shared Function GetBetween2(ByRef src As String, ByVal key1 As String, ByVal key2 As String) As String
-        Dim str1 As Integer
-        Dim str2 As Integer
+        Dim startIndex As Integer
+        Dim endIndex As Integer
         If src.IndexOf(key1) = -1 Then Return ""
-        str1 = src.IndexOf(key1) + key1.Length
-        str2 = src.IndexOf(key2, str1)
-        If str1 <> -1 And str2 > str1 Then
-            GetBetween2 = src.Substring(str1, str2 - str1)
-            src = src.Substring(str2)
+        startIndex = src.IndexOf(key1) + key1.Length
+        endIndex = src.IndexOf(key2, startIndex)
+        If startIndex <> -1 And endIndex > startIndex Then
+            GetBetween2 = src.Substring(startIndex, endIndex - startIndex)
+            src = src.Substring(endIndex)
         Else
             Return ""
         End If
@@ -499,12 +497,12 @@ End Enum
 Public Class Comparer
     Implements System.Collections.IComparer
     Public ComparisonMode As ComparisonMode
-    Private Columns As Integer
+    Private Column As Integer
     Public SortOrder As SortOrder
-    Public Sub New(ByVal Columns As Integer, ByVal sortOrder As SortOrder)
-        Me.Columns = Columns
+    Public Sub New(ByVal Column As Integer, ByVal sortOrder As SortOrder)
+        Me.Column = Column
         Me.SortOrder = sortOrder
-        If Columns < 2 Or Columns = 4 Then
+        If Column < 2 Or Column = 4 Then
             Me.ComparisonMode = AuctionMagicManager.ComparisonMode.String
         Else
             Me.ComparisonMode = AuctionMagicManager.ComparisonMode.Number
@@ -516,11 +514,11 @@ Public Class Comparer
         If Not (TypeOf x Is ListViewItem) Then Exit Function
         If Not (TypeOf y Is ListViewItem) Then Exit Function
 
-        Dim ListViewItem As ListViewItem = CType(x, ListViewItem)
-        Dim ListViewItem1 As ListViewItem = CType(y, ListViewItem)
+        Dim itemX As ListViewItem = CType(x, ListViewItem)
+        Dim itemY As ListViewItem = CType(y, ListViewItem)
 
-        Dim s1 As String = ListViewItem.SubItems(Columns).Text
-        Dim s2 As String = ListViewItem1.SubItems(Columns).Text
+        Dim s1 As String = itemX.SubItems(Column).Text
+        Dim s2 As String = itemY.SubItems(Column).Text
 
         Select Case Me.ComparisonMode
             Case AuctionMagicManager.ComparisonMode.Number
@@ -556,47 +554,47 @@ Public Class Comparer
         If SortOrder = SortOrder.Descending Then Compare = -Compare
     End Function
     Function TimetoString(ByVal time As String) As String
-        Dim tmp As Integer
-        Dim tmp2 As String
+        Dim number As Integer
+        Dim digits As String
         If time.IndexOf("年 ") <> -1 Then
-            tmp2 = time.Substring(0, time.IndexOf("年 "))
+            digits = time.Substring(0, time.IndexOf("年 "))
         Else
-            tmp2 = "00"
+            digits = "00"
         End If
         If time.IndexOf("年 ") <> -1 Then
-            tmp = Integer.Parse(time.Substring(time.IndexOf("年 ") + 2, time.IndexOf("月 ") - time.IndexOf("年 ") - 2))
-            If tmp < 10 Then
-                tmp2 &= "0" & tmp.ToString
+            number = Integer.Parse(time.Substring(time.IndexOf("年 ") + 2, time.IndexOf("月 ") - time.IndexOf("年 ") - 2))
+            If number < 10 Then
+                digits &= "0" & number.ToString
             Else
-                tmp2 &= tmp.ToString
+                digits &= number.ToString
             End If
         Else
-            tmp = Integer.Parse(time.Substring(0, time.IndexOf("月 ")))
-            If tmp < 10 Then
-                tmp2 &= "0" & tmp.ToString
+            number = Integer.Parse(time.Substring(0, time.IndexOf("月 ")))
+            If number < 10 Then
+                digits &= "0" & number.ToString
             Else
-                tmp2 &= tmp.ToString
+                digits &= number.ToString
             End If
         End If
-        tmp = Integer.Parse(time.Substring(time.IndexOf("月 ") + 2, time.IndexOf("日 ") - time.IndexOf("月 ") - 2))
-        If tmp < 10 Then
-            tmp2 &= "0" & tmp.ToString
+        number = Integer.Parse(time.Substring(time.IndexOf("月 ") + 2, time.IndexOf("日 ") - time.IndexOf("月 ") - 2))
+        If number < 10 Then
+            digits &= "0" & number.ToString
         Else
-            tmp2 &= tmp.ToString
+            digits &= number.ToString
         End If
-        tmp = Integer.Parse(time.Substring(time.IndexOf("日 ") + 2, time.IndexOf("時 ") - time.IndexOf("日 ") - 2))
-        If tmp < 10 Then
-            tmp2 &= "0" & tmp.ToString
+        number = Integer.Parse(time.Substring(time.IndexOf("日 ") + 2, time.IndexOf("時 ") - time.IndexOf("日 ") - 2))
+        If number < 10 Then
+            digits &= "0" & number.ToString
         Else
-            tmp2 &= tmp.ToString
+            digits &= number.ToString
         End If
-        tmp = Integer.Parse(time.Substring(time.IndexOf("時 ") + 2, time.IndexOf("分") - time.IndexOf("時 ") - 2))
-        If tmp < 10 Then
-            tmp2 &= "0" & tmp.ToString
+        number = Integer.Parse(time.Substring(time.IndexOf("時 ") + 2, time.IndexOf("分") - time.IndexOf("時 ") - 2))
+        If number < 10 Then
+            digits &= "0" & number.ToString
         Else
-            tmp2 &= tmp.ToString
+            digits &= number.ToString
         End If
-        Return tmp2
+        Return digits
     End Function
 End Class
 Public Class SettingData

@@ -197,7 +197,7 @@ Partial Public Class ReSubmitAuction
             MessageBox.Show("開始価格を変更するオークションを選択して下さい。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Return
         End If
-        Dim mode1 As Boolean = False
+        Dim relative As Boolean = False
         Dim item As System.Windows.Forms.ListViewItem
         Dim txt As String
         Try
@@ -209,14 +209,14 @@ Partial Public Class ReSubmitAuction
             ' A leading + or - makes the value relative to each row's column 2. Otherwise it is an
             ' absolute price. Zero, empty or unparseable input gives 変更なし.
             If Me.textboxStartPrice.Text.Chars(0) = "+" Or Me.textboxStartPrice.Text.Chars(0) = "-" Then
-                mode1 = True
+                relative = True
             End If
             txt = Strings.Format(intStartPrice, "#,##0") & " 円"
         Catch ex As Exception
             txt = "変更なし"
         End Try
         For Each item In ListView.SelectedItems
-            If mode1 = True Then
+            If relative = True Then
                 Dim temp As Object
                 temp = intStartPrice + Int(item.SubItems(2).Text.Replace(",", "").Replace(" 円", ""))
                 ' Example: column 2 is 1,000 with "-300", giving 700 円. With "-1500" the result is
@@ -237,7 +237,7 @@ Partial Public Class ReSubmitAuction
             MessageBox.Show("即決価格を変更するオークションを選択して下さい。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Return
         End If
-        Dim mode1 As Boolean = False
+        Dim relative As Boolean = False
         Dim item As System.Windows.Forms.ListViewItem
         Dim txt As String
         Try
@@ -253,14 +253,14 @@ Partial Public Class ReSubmitAuction
                 Exit Try
             End If
             If Me.textboxHopePrice.Text.Chars(0) = "+" Or Me.textboxHopePrice.Text.Chars(0) = "-" Then
-                mode1 = True
+                relative = True
             End If
             txt = Strings.Format(intHopePrice, "#,##0") & " 円"
         Catch ex As Exception
             txt = "変更なし"
         End Try
         For Each item In Me.ListView.SelectedItems
-            If mode1 = True Then
+            If relative = True Then
                 Dim temp As Object
                 temp = intHopePrice + Int(item.SubItems(2).Text.Replace(",", "").Replace(" 円", ""))
                 If temp < 1 Then

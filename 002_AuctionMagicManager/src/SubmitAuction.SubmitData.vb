@@ -18,18 +18,18 @@ Partial Public Class SubmitAuction
         Dim Param, dat2 As String
         ' Each flag lets a radio group be written once. Every button of a group is visited with
         ' the same name, so without the flag the value would be added once per button.
-        Dim flg1, flg3, flg4, flg5, flg6 As Boolean
+        Dim shiptime, shipping, salesmode, istatus, retpolicy As Boolean
 
         Dim postDataBytes As Byte()
 
         Try
 
             Param = ""
-            flg1 = True
-            flg3 = True
-            flg4 = True
-            flg5 = True
-            flg6 = True
+            shiptime = True
+            shipping = True
+            salesmode = True
+            istatus = True
+            retpolicy = True
 
             'ドキュメントコレクションを得る。
             objElementsRef = AxWebBrowser1.Document.forms(index)
@@ -360,7 +360,7 @@ Partial Public Class SubmitAuction
                                 If CurrentSellingData.aspj4 = True Then
                                     Param = Param & "&" & k.name & "=" & k.value
                                 End If
-                            ElseIf k.name = "salesmode" And flg4 = True Then '販売形態
+                            ElseIf k.name = "salesmode" And salesmode = True Then '販売形態
 
                                 ' "offer" is chosen only when the start price equals the
                                 ' buy-it-now price and Offer is set; in every other case "auction"
@@ -390,7 +390,7 @@ Partial Public Class SubmitAuction
                                 ' The flag is part of the branch condition, so later salesmode
                                 ' buttons no longer match it and fall to the next branch, which
                                 ' adds nothing: the group's value is written once.
-                                flg4 = False
+                                salesmode = False
 
                             ElseIf k.name = "salesmode" Then
 
@@ -421,44 +421,44 @@ Partial Public Class SubmitAuction
                             ElseIf k.name = "shipping" Then
                                 ' Only shipping 0 ("buyer") and 1 ("seller") are written. Any
                                 ' other value sends nothing for the group and leaves the flag set.
-                                If CurrentSellingData.shipping = 0 And flg3 = True Then
+                                If CurrentSellingData.shipping = 0 And shipping = True Then
                                     Param = Param & "&" & k.name & "=buyer"
-                                    flg3 = False
-                                ElseIf CurrentSellingData.shipping = 1 And flg3 = True Then
+                                    shipping = False
+                                ElseIf CurrentSellingData.shipping = 1 And shipping = True Then
                                     Param = Param & "&" & k.name & "=seller"
-                                    flg3 = False
+                                    shipping = False
                                 End If
                             ElseIf k.name = "shiptime" Then
                                 ' shiptime 0 becomes "payment" and 1 becomes "close"; other values
                                 ' send nothing.
-                                If CurrentSellingData.shiptime = 0 And flg1 = True Then
+                                If CurrentSellingData.shiptime = 0 And shiptime = True Then
                                     Param = Param & "&" & k.name & "=payment"
-                                    flg1 = False
-                                ElseIf CurrentSellingData.shiptime = 1 And flg1 = True Then
+                                    shiptime = False
+                                ElseIf CurrentSellingData.shiptime = 1 And shiptime = True Then
                                     Param = Param & "&" & k.name & "=close"
-                                    flg1 = False
+                                    shiptime = False
                                 End If
                             ElseIf k.name = "istatus" Then
                                 ' ItemStatus 0, 1 and 2 become "used", "new" and "other"; any
                                 ' other number leaves istatus out.
-                                If CurrentSellingData.ItemStatus = 0 And flg5 = True Then
+                                If CurrentSellingData.ItemStatus = 0 And istatus = True Then
                                     Param = Param & "&" & k.name & "=used"
-                                    flg5 = False
-                                ElseIf CurrentSellingData.ItemStatus = 1 And flg5 = True Then
+                                    istatus = False
+                                ElseIf CurrentSellingData.ItemStatus = 1 And istatus = True Then
                                     Param = Param & "&" & k.name & "=new"
-                                    flg5 = False
-                                ElseIf CurrentSellingData.ItemStatus = 2 And flg5 = True Then
+                                    istatus = False
+                                ElseIf CurrentSellingData.ItemStatus = 2 And istatus = True Then
                                     Param = Param & "&" & k.name & "=other"
-                                    flg5 = False
+                                    istatus = False
                                 End If
                             ElseIf k.name = "retpolicy" Then
                                 ' Only RetPolicy 0 or 1 is sent, as the same digit.
-                                If CurrentSellingData.RetPolicy = 0 And flg6 = True Then
+                                If CurrentSellingData.RetPolicy = 0 And retpolicy = True Then
                                     Param = Param & "&" & k.name & "=0"
-                                    flg6 = False
-                                ElseIf CurrentSellingData.RetPolicy = 1 And flg6 = True Then
+                                    retpolicy = False
+                                ElseIf CurrentSellingData.RetPolicy = 1 And retpolicy = True Then
                                     Param = Param & "&" & k.name & "=1"
-                                    flg6 = False
+                                    retpolicy = False
                                 End If
                             Else
                                 ' Any other box or button is sent with its page value only if the

@@ -24,20 +24,14 @@ Partial Public Class SubmitAuction
         Dim boundary As String
         Dim header As String
 
-        Dim readData() As Byte
-        Dim ms As Integer
+        Dim postData() As Byte
 
-        Dim mbox As Object
+        Dim inputElement As Object
 
-        Dim Flag3 As Boolean
+        Dim HasImage2 As Boolean
 
-        Dim i As Integer
         Dim j As Integer
-        Dim l As Integer
-        Dim m As Integer
-        Dim n As Integer
-        Dim o As Integer
-        Dim p As Integer
+        Dim offset As Integer
 
         Try
             Ref = AxWebBrowser1.LocationURL + AxWebBrowser1.Document.forms(0).action
@@ -49,7 +43,7 @@ Partial Public Class SubmitAuction
              "" + vbCrLf + _
              "Cookie: " + AxWebBrowser1.Document.cookie + vbCrLf
 
-            Flag3 = True
+            HasImage2 = True
 
             If Not (CurrentSellingData.PicturePath(0) = "") Then
                 Dim f As New IO.FileInfo(CurrentSellingData.PicturePath(0))
@@ -117,13 +111,13 @@ Partial Public Class SubmitAuction
                     "" + vbCrLf)
 
                 Pic2 = New Byte() {}
-                Flag3 = False
+                HasImage2 = False
             End If
 
-            ' The Flag3 rule means that when picture 2 is empty, picture 3 is never read and no
+            ' The HasImage2 rule means that when picture 2 is empty, picture 3 is never read and no
             ' ImageFile3 part is sent at all. When picture 2 is set but picture 3 is empty, an
             ' empty ImageFile3 part is still sent.
-            If CurrentSellingData.PicturePath(2) <> "" And Flag3 Then
+            If CurrentSellingData.PicturePath(2) <> "" And HasImage2 Then
                 Dim f As New IO.FileInfo(CurrentSellingData.PicturePath(2))
 
                 If f.Exists AndAlso f.Length > 0 Then
@@ -152,7 +146,7 @@ Partial Public Class SubmitAuction
                     Exit Sub
                 End If
             Else
-                If Flag3 Then
+                If HasImage2 Then
                     Pic3HedderData = System.Text.Encoding.ASCII.GetBytes(vbCrLf + "--" + boundary + vbCrLf + _
                      "Content-Disposition: form-data; name=""ImageFile3""; filename=""""" + vbCrLf + _
                      "Content-Type: application/octet-stream" + vbCrLf + _
@@ -167,14 +161,14 @@ Partial Public Class SubmitAuction
             FooterImput = vbCrLf
             ' Every named hidden input of the first form is copied as a text part, so the POST
             ' carries the page's own hidden fields with the pictures.
-            For Each mbox In AxWebBrowser1.Document.forms(0).getElementsByTagName("input")
-                If mbox.name <> Nothing AndAlso mbox.type = "hidden" Then
+            For Each inputElement In AxWebBrowser1.Document.forms(0).getElementsByTagName("input")
+                If inputElement.name <> Nothing AndAlso inputElement.type = "hidden" Then
 
                     FooterImput = FooterImput + _
                         "--" + boundary + vbCrLf + _
-                        "Content-Disposition: form-data; name=""" + mbox.name + """" + vbCrLf + _
+                        "Content-Disposition: form-data; name=""" + inputElement.name + """" + vbCrLf + _
                         vbCrLf + _
-                        mbox.value + vbCrLf
+                        inputElement.value + vbCrLf
                 End If
             Next
 
@@ -187,49 +181,49 @@ Partial Public Class SubmitAuction
             ' 0 bytes, one 5000-byte picture and a 400-byte footer give an upper bound of 5649,
             ' which is 5650 bytes. Every part must be assigned by this point, or reading its
             ' Length fails and the item is marked 画像エラー(4).
-            ReDim readData(Pic1HedderData.Length + Pic2HedderData.Length + Pic3HedderData.Length + Pic1.Length + Pic2.Length + Pic3.Length + FooterBytes.Length - 1)
+            ReDim postData(Pic1HedderData.Length + Pic2HedderData.Length + Pic3HedderData.Length + Pic1.Length + Pic2.Length + Pic3.Length + FooterBytes.Length - 1)
 
-            l = 0
+            offset = 0
             For j = 0 To Pic1HedderData.Length - 1
-                readData((l) + j) = Pic1HedderData(j)
+                postData(offset + j) = Pic1HedderData(j)
             Next
-            l = l + Pic1HedderData.Length
+            offset = offset + Pic1HedderData.Length
 
             For j = 0 To Pic1.Length - 1
-                readData((l) + j) = Pic1(j)
+                postData(offset + j) = Pic1(j)
             Next
-            l = l + Pic1.Length
+            offset = offset + Pic1.Length
 
             For j = 0 To Pic2HedderData.Length - 1
-                readData((l) + j) = Pic2HedderData(j)
+                postData(offset + j) = Pic2HedderData(j)
             Next
-            l = l + Pic2HedderData.Length
+            offset = offset + Pic2HedderData.Length
 
             For j = 0 To Pic2.Length - 1
-                readData((l) + j) = Pic2(j)
+                postData(offset + j) = Pic2(j)
             Next
-            l = l + Pic2.Length
+            offset = offset + Pic2.Length
 
             For j = 0 To Pic3HedderData.Length - 1
-                readData((l) + j) = Pic3HedderData(j)
+                postData(offset + j) = Pic3HedderData(j)
             Next
-            l = l + Pic3HedderData.Length
+            offset = offset + Pic3HedderData.Length
 
             For j = 0 To Pic3.Length - 1
-                readData((l) + j) = Pic3(j)
+                postData(offset + j) = Pic3(j)
             Next
-            l = l + Pic3.Length
+            offset = offset + Pic3.Length
 
             For j = 0 To FooterBytes.Length - 1
-                readData((l) + j) = FooterBytes(j)
+                postData(offset + j) = FooterBytes(j)
             Next
 
             ' Passing post data and these headers to Navigate2 makes the browser send a POST with
             ' the page's cookie and a Referer of the current page.
-            AxWebBrowser1.Navigate2(Ref, Nothing, Nothing, readData, header)
+            AxWebBrowser1.Navigate2(Ref, Nothing, Nothing, postData, header)
 
             header = Nothing
-            readData = Nothing
+            postData = Nothing
 
             Pic1HedderData = Nothing
             Pic2HedderData = Nothing
